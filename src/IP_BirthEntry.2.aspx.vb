@@ -1,6 +1,6 @@
-Imports Cylaza.Sysatro.CAS.Domain
-Imports Cylaza.Sysatro.CAS.Core
-Imports Cylaza.Sysatro.CAS.SqlDataLayer
+Imports Cylaza.Mediware.CAS.Domain
+Imports Cylaza.Mediware.CAS.Core
+Imports Cylaza.Mediware.CAS.SqlDataLayer
 Imports System.Web
 Imports System.Web.UI
 Imports System.Web.UI.WebControls

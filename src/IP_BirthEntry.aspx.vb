@@ -5,7 +5,7 @@ Imports System.Data
 Imports System.Web
 Imports System.Web.SessionState
 Imports System.Data.SqlClient
-Imports Cylaza.Sysatro.CAS.Domain
+Imports Cylaza.Mediware.CAS.Domain
 
 Imports CIMS
 
@@ -70,7 +70,7 @@ Partial Public Class IP_BirthEntry
     ''' A new page instance is built for each request, so these fields start fresh every time and
     ''' keep nothing between postbacks.
     ''' </summary>
-    Dim _BillingBLL As New Cylaza.Sysatro.CAS.Domain.BillingBLL
+    Dim _BillingBLL As New Cylaza.Mediware.CAS.Domain.BillingBLL
     Dim _dt As New DataTable
 
     Private _genFunc As New GenFunction

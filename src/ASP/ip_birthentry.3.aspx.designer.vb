@@ -15,7 +15,8 @@ Partial Public Class ip_birthentry_aspx
         dvMain = ctrl
         ctrl.TemplateControl = Me
         ctrl.ID = "dvMain"
-        CType(ctrl, IAttributeAccessor).SetAttribute("style", "width: 100%; height: 100%; box-sizing: border-box;")
+        Dim accessor As IAttributeAccessor = TryCast(CObj(ctrl), IAttributeAccessor)
+        If accessor IsNot Nothing Then accessor.SetAttribute("style", "width: 100%; height: 100%; box-sizing: border-box;")
         Dim lblDateCtrl As TextBox
         Dim hdnRgCodeCtrl, hdnPtc_typeCtrl, hdnPtcMobileCtrl, hidSlnoCtrl, hdnRegNewStatusCtrl, hdstillBirthCtrl, hdnAdmitDateCtrl As HiddenField
         Dim txtAddress1Ctrl, txtAddress2Ctrl, txtAddress3Ctrl As TextBox
@@ -490,7 +491,8 @@ Partial Public Class ip_birthentry_aspx
         UpdatePanel1 = ctrl
         ctrl.ContentTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control12))
         ctrl.ID = "UpdatePanel1"
-        CType(ctrl, IAttributeAccessor).SetAttribute("style", "width: 100%; height: 100%; box-sizing: border-box;")
+        Dim accessor As IAttributeAccessor = TryCast(CObj(ctrl), IAttributeAccessor)
+        If accessor IsNot Nothing Then accessor.SetAttribute("style", "width: 100%; height: 100%; box-sizing: border-box;")
         ctrl.UpdateMode = UpdatePanelUpdateMode.Conditional
         __BuildControl__control192(ctrl.Triggers)
         Return ctrl
