@@ -22,6 +22,12 @@ Partial Public Class ip_birthentry_aspx
         End If
     End Sub
 
+    Protected Overrides ReadOnly Property SupportAutoEvents() As Boolean
+        Get
+            Return False
+        End Get
+    End Property
+
     <DebuggerNonUserCode()>
     Private Function __BuildControl__control3() As HtmlMeta
         Dim ctrl As HtmlMeta = New HtmlMeta()
@@ -41,60 +47,10 @@ Partial Public Class ip_birthentry_aspx
     End Function
 
     <DebuggerNonUserCode()>
-    Private Function __BuildControl__control5() As HtmlLink
-        Dim ctrl As HtmlLink = New HtmlLink()
-        ctrl.TemplateControl = Me
-        ctrl.Href = "../css/EMRStyle.css"
-        CType(ctrl, IAttributeAccessor).SetAttribute("rel", "stylesheet")
-        CType(ctrl, IAttributeAccessor).SetAttribute("type", "text/css")
-        Return ctrl
-    End Function
-
-    <DebuggerNonUserCode()>
-    Private Function __BuildControl__control6() As HtmlLink
-        Dim ctrl As HtmlLink = New HtmlLink()
-        ctrl.TemplateControl = Me
-        ctrl.Href = "../css/FDStyle.css"
-        CType(ctrl, IAttributeAccessor).SetAttribute("rel", "stylesheet")
-        CType(ctrl, IAttributeAccessor).SetAttribute("type", "text/css")
-        Return ctrl
-    End Function
-
-    <DebuggerNonUserCode()>
-    Private Function __BuildControl__control7() As HtmlLink
-        Dim ctrl As HtmlLink = New HtmlLink()
-        ctrl.TemplateControl = Me
-        ctrl.Href = "../css/EMRPatientRecord.css"
-        CType(ctrl, IAttributeAccessor).SetAttribute("rel", "stylesheet")
-        CType(ctrl, IAttributeAccessor).SetAttribute("type", "text/css")
-        Return ctrl
-    End Function
-
-    <DebuggerNonUserCode()>
-    Private Function __BuildControl__control8() As HtmlLink
-        Dim ctrl As HtmlLink = New HtmlLink()
-        ctrl.TemplateControl = Me
-        ctrl.Href = "../jqueryui/css/cupertino/jquery-ui-1.10.0.custom.css"
-        CType(ctrl, IAttributeAccessor).SetAttribute("rel", "stylesheet")
-        CType(ctrl, IAttributeAccessor).SetAttribute("type", "text/css")
-        Return ctrl
-    End Function
-
-    <DebuggerNonUserCode()>
     Private Function __BuildControl__control9() As HtmlLink
         Dim ctrl As HtmlLink = New HtmlLink()
         ctrl.TemplateControl = Me
         ctrl.Href = "../CSS/jquery.datetimepicker.css"
-        CType(ctrl, IAttributeAccessor).SetAttribute("rel", "stylesheet")
-        CType(ctrl, IAttributeAccessor).SetAttribute("type", "text/css")
-        Return ctrl
-    End Function
-
-    <DebuggerNonUserCode()>
-    Private Function __BuildControl__control10() As HtmlLink
-        Dim ctrl As HtmlLink = New HtmlLink()
-        ctrl.TemplateControl = Me
-        ctrl.Href = "../CSS/jquery-DT-pagination.css"
         CType(ctrl, IAttributeAccessor).SetAttribute("rel", "stylesheet")
         CType(ctrl, IAttributeAccessor).SetAttribute("type", "text/css")
         Return ctrl
@@ -106,24 +62,14 @@ Partial Public Class ip_birthentry_aspx
         ctrl.TemplateControl = Me
         Dim metaCtrl As HtmlMeta
         Dim titleCtrl As HtmlTitle
-        Dim emrStyleCtrl, fdStyleCtrl, patientRecordCtrl, jqueryUiCtrl, pickerCssCtrl, paginationCtrl As HtmlLink
+        Dim pickerCssCtrl As HtmlLink
         Dim parser As IParserAccessor = ctrl
         metaCtrl = __BuildControl__control3()
         parser.AddParsedSubObject(metaCtrl)
         titleCtrl = __BuildControl__control4()
         parser.AddParsedSubObject(titleCtrl)
-        emrStyleCtrl = __BuildControl__control5()
-        parser.AddParsedSubObject(emrStyleCtrl)
-        fdStyleCtrl = __BuildControl__control6()
-        parser.AddParsedSubObject(fdStyleCtrl)
-        patientRecordCtrl = __BuildControl__control7()
-        parser.AddParsedSubObject(patientRecordCtrl)
-        jqueryUiCtrl = __BuildControl__control8()
-        parser.AddParsedSubObject(jqueryUiCtrl)
         pickerCssCtrl = __BuildControl__control9()
         parser.AddParsedSubObject(pickerCssCtrl)
-        paginationCtrl = __BuildControl__control10()
-        parser.AddParsedSubObject(paginationCtrl)
         ctrl.SetRenderMethodDelegate(New RenderMethod(AddressOf __Render__control2))
         Return ctrl
     End Function
@@ -134,17 +80,9 @@ Partial Public Class ip_birthentry_aspx
         __w.Write(vbCrLf & "    ")
         parameterContainer.Controls(1).RenderControl(__w)
         __w.Write(vbCrLf & "    ")
-        parameterContainer.Controls(2).RenderControl(__w)
-        __w.Write(vbCrLf & "    ")
-        parameterContainer.Controls(3).RenderControl(__w)
-        __w.Write(vbCrLf & "    ")
-        parameterContainer.Controls(4).RenderControl(__w)
-        __w.Write(vbCrLf & vbCrLf & "    <style type=""text/css"">" & vbCrLf & "        .modalBackground {" & vbCrLf & "            background-color: black;" & vbCrLf & "            filter: alpha(opacity=90);" & vbCrLf & "            opacity: 0.8;" & vbCrLf & "        }" & vbCrLf & "        " & vbCrLf & "        .modalPopup {" & vbCrLf & "            background-color: transparent;" & vbCrLf & "            border-width: 0px;" & vbCrLf & "            -moz-border-radius: 5px;" & vbCrLf & "            -webkit-border-radius: 5px;" & vbCrLf & "            border-radius: 10px;" & vbCrLf & "        }" & vbCrLf & "    </style>" & vbCrLf & vbCrLf & "    ")
-        parameterContainer.Controls(5).RenderControl(__w)
+        __w.Write(vbCrLf & "    <style type=""text/css"">" & vbCrLf & "        .modalBackground {" & vbCrLf & "            background-color: black;" & vbCrLf & "            filter: alpha(opacity=90);" & vbCrLf & "            opacity: 0.8;" & vbCrLf & "        }" & vbCrLf & "        " & vbCrLf & "        .modalPopup {" & vbCrLf & "            background-color: transparent;" & vbCrLf & "            border-width: 0px;" & vbCrLf & "            -moz-border-radius: 5px;" & vbCrLf & "            -webkit-border-radius: 5px;" & vbCrLf & "            border-radius: 10px;" & vbCrLf & "        }" & vbCrLf & "    </style>" & vbCrLf & vbCrLf & "    ")
         __w.Write(vbCrLf & "    <script type=""text/javascript"" src=""../js/jquery.js""></script>" & vbCrLf & "    <script type=""text/javascript"" src=""../jqueryui/js/jquery.datetimepicker.js"" charset=""utf-8""></script>" & vbCrLf & "    <script type=""text/javascript"" src=""../js/BirthEntry.js""></script>" & vbCrLf & "    ")
-        parameterContainer.Controls(6).RenderControl(__w)
-        __w.Write(vbCrLf & "    ")
-        parameterContainer.Controls(7).RenderControl(__w)
+        parameterContainer.Controls(2).RenderControl(__w)
         __w.Write(vbCrLf & vbCrLf & "    <script type=""text/javascript"">" & vbCrLf & "       " & vbCrLf & "        $(document).ready(function () {" & vbCrLf & vbCrLf & "            if ('")
         __w.Write(Request("Module"))
         __w.Write("' == 'NS') {" & vbCrLf & "                    if ('")
