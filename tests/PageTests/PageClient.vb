@@ -44,7 +44,7 @@ Public Class PageClient
     End Function
 
     ''' <summary>A server-side HtmlInputButton posts back through __EVENTTARGET.</summary>
-    Public Function RaiseEvent(target As String) As String
+    Public Function PostEvent(target As String) As String
         Dim extra As New Dictionary(Of String, String)
         extra("__EVENTTARGET") = target
         extra("__EVENTARGUMENT") = ""
