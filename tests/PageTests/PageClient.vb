@@ -2,7 +2,6 @@ Imports System.IO
 Imports System.Net
 Imports System.Text
 Imports System.Text.RegularExpressions
-Imports System.Web
 
 ''' <summary>
 ''' Talks to the started site as a browser would: keeps the session cookie, reads the form's
@@ -15,11 +14,14 @@ Public Class PageClient
     Private ReadOnly _cookies As New CookieContainer()
     Public Property Html As String = ""
     Public Property Url As String = ""
+    Public Property FollowRedirects As Boolean = True
+    ''' <summary>Where a redirect that was not followed points.</summary>
+    Public Property Location As String = ""
     Public ReadOnly Fields As New Dictionary(Of String, String)
     Private ReadOnly _disabled As New HashSet(Of String)
 
     Public Sub SignIn(Optional user As String = "U1", Optional hoCode As String = "H1")
-        GetPage("/SignIn.aspx?user=" & user & "&ho=" & hoCode & "&ReturnUrl=" & HttpUtility.UrlEncode(PagePath))
+        GetPage("/SignIn.aspx?user=" & user & "&ho=" & hoCode & "&ReturnUrl=" & WebUtility.UrlEncode(PagePath))
     End Sub
 
     Public Function Open(Optional query As String = "") As String
@@ -60,7 +62,7 @@ Public Class PageClient
         For Each pair In posted
             If _disabled.Contains(pair.Key) AndAlso Not extra.ContainsKey(pair.Key) Then Continue For
             If body.Length > 0 Then body.Append("&"c)
-            body.Append(HttpUtility.UrlEncode(pair.Key)).Append("="c).Append(HttpUtility.UrlEncode(pair.Value))
+            body.Append(WebUtility.UrlEncode(pair.Key)).Append("="c).Append(WebUtility.UrlEncode(pair.Value))
         Next
         Dim request = CreateRequest(Url, "POST")
         request.ContentType = "application/x-www-form-urlencoded"
@@ -77,7 +79,7 @@ Public Class PageClient
         Dim request = CType(WebRequest.Create(address), HttpWebRequest)
         request.Method = method
         request.CookieContainer = _cookies
-        request.AllowAutoRedirect = True
+        request.AllowAutoRedirect = FollowRedirects
         request.Timeout = 60000
         Return request
     End Function
@@ -100,6 +102,7 @@ Public Class PageClient
                 Html = reader.ReadToEnd()
             End Using
             Url = response.ResponseUri.ToString()
+            Location = If(response.Headers("Location"), "")
         End Using
         If parse Then ReadFields()
         Return Html
@@ -119,14 +122,14 @@ Public Class PageClient
         Next
         For Each area As Match In Regex.Matches(Html, "<textarea\b([^>]*)>(.*?)</textarea>", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
             Dim attrs = Attributes(area.Groups(1).Value)
-            If attrs.ContainsKey("name") Then Fields(attrs("name")) = HttpUtility.HtmlDecode(area.Groups(2).Value)
+            If attrs.ContainsKey("name") Then Fields(attrs("name")) = WebUtility.HtmlDecode(area.Groups(2).Value)
         Next
     End Sub
 
     Private Shared Function Attributes(tag As String) As Dictionary(Of String, String)
         Dim result As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
         For Each attr As Match In Regex.Matches(tag, "([\w\-:]+)\s*=\s*(?:""([^""]*)""|'([^']*)')")
-            result(attr.Groups(1).Value) = HttpUtility.HtmlDecode(attr.Groups(2).Value & attr.Groups(3).Value)
+            result(attr.Groups(1).Value) = WebUtility.HtmlDecode(attr.Groups(2).Value & attr.Groups(3).Value)
         Next
         Return result
     End Function
@@ -137,7 +140,7 @@ Public Class PageClient
         Dim found = Fields.Keys.Where(Function(k) k.EndsWith("$" & id)).ToList()
         If found.Count = 1 Then Return found(0)
         If anyControl Then
-            Dim m = Regex.Match(Html, "name=""([^""]*\$" & Regex.Escape(id) & ")""")
+            Dim m = Regex.Match(Html, "name=""((?:[^""]*\$)?" & Regex.Escape(id) & ")""")
             If m.Success Then Return m.Groups(1).Value
             Return id
         End If
@@ -146,6 +149,11 @@ Public Class PageClient
 
     Public Function Value(id As String) As String
         Return Fields(FieldName(id))
+    End Function
+
+    ''' <summary>The posted values of every field named ID in the grid rows, in row order.</summary>
+    Public Function Values(id As String) As List(Of String)
+        Return Fields.Where(Function(f) f.Key.EndsWith("$" & id)).Select(Function(f) f.Value).ToList()
     End Function
 
     Public Sub SetValue(id As String, text As String)
