@@ -76,7 +76,7 @@ Partial Class IP_BirthEntry
             '***************RepeaterFooter Add 
             If e.CommandName = "AddRow" Then
 
-                Dim item As RepeaterItem
+                Dim item As Control
                 ' The footer is the last child in the repeater's Controls, not in Items. All entry
                 ' fields are read from it.
                 item = rptChildDetails.Controls(rptChildDetails.Controls.Count - 1).Controls(0)
@@ -182,6 +182,7 @@ Partial Class IP_BirthEntry
                 ElseIf CType(item.FindControl("txtdelivery"), TextBox).Text = "" And hidManDelivery.Value = "Y" Then
                     _genFunc.RunScript(Me, "ShowError('Warning','Please enter Delivery');", False)
                     CType(item.FindControl("txtdelivery"), TextBox).Focus()
+                    Exit Sub
                 End If
 
                 ' Norms are read again on every add, and only the first row is used. All four
@@ -279,7 +280,7 @@ Partial Class IP_BirthEntry
                 Next
 
 
-                Dim itemFoot As RepeaterItem
+                Dim itemFoot As Control
                 itemFoot = rptChildDetails.Controls(rptChildDetails.Controls.Count - 1).Controls(0)
 
                 drFinal = dtFinal.NewRow()
@@ -390,7 +391,7 @@ Partial Class IP_BirthEntry
             '*****************RepeaterBody Edit
             If e.CommandName = "Edit" Then
 
-                Dim item As RepeaterItem
+                Dim item As Control
 
 
                 ' This flag must be set before AddRow runs. AddRow uses it to overwrite the
@@ -528,7 +529,7 @@ Partial Class IP_BirthEntry
 
             '*****************RepeaterFooter Clear
             If e.CommandName = "Clear" Then
-                Dim item As RepeaterItem
+                Dim item As Control
                 item = rptChildDetails.Controls(rptChildDetails.Controls.Count - 1).Controls(0)
                 CType(item.FindControl("txtSlno"), TextBox).Text = ""
                 CType(item.FindControl("txtFooterPatientNo"), TextBox).Text = ""

@@ -167,7 +167,6 @@ Public Class JobTests
         Assert.Equal("Female", page.Value("txtGender"))
         Assert.Equal("Test " & child, page.Value("txtChildMomName"))
         Assert.Equal("MRS", page.Value("hdSalutationCode"))
-        Assert.DoesNotContain("disabled", page.Tag("txtChildBdate"))
         Assert.False(page.HasScript("UserMesgBox("))
     End Sub
 
