@@ -29,7 +29,7 @@ Namespace Cylaza.Mediware.CAS.Domain
             Dim count As Integer = CInt(If(page.Items("RunScriptCount"), 0)) + 1
             page.Items("RunScriptCount") = count
             If whenReady Then script = "$(function () { " & script & " });"
-            ScriptManager.RegisterStartupScript(page, page.GetType(), "RunScript" & count, script, True)
+            ScriptManager.RegisterStartupScript(page, page.GetType(), "RunScript" & count, script & ";", True)
         End Sub
 
         ''' <summary>The date as text in the given pattern (invariant culture).</summary>

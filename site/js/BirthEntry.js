@@ -54,3 +54,14 @@ function NumbersOnly(e) {
     var key = e.which || e.keyCode;
     return key < 32 || (key >= 48 && key <= 57);
 }
+
+// The admission panel's visible Save posts the hidden server button btnAdmSave.
+$(document).on('click', '#btnAdmissionSave', function () {
+    $('#btnAdmSave').click();
+});
+
+// The server clicks this hidden button once the new-born details are loaded: the entry row is then
+// a new registration, which needs no patient number.
+$(document).on('click', '#btLoadNewPatientDetails', function () {
+    $("input[id$='hdfooterRegStatus']").val('N');
+});

@@ -15,6 +15,30 @@ Public Class BrowserTests
 
     <Fact>
     Public Sub SaveWithoutPatientShowsWarning()
+        InBrowser("",
+            Sub(page)
+                page.Evaluate("document.getElementById('txtPatientNo').value = ''; document.getElementById('btnSave').click()")
+                page.WaitFor("document.getElementById('divMessage') != null")
+                Assert.Equal("Warning: Please enter patient ID", CStr(page.Evaluate("$('#divMessage').text()")))
+                Assert.True(CBool(page.Evaluate("$('#divMessage').is(':visible')")))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DeleteAsksAndYesDeletes()
+        Dim slNo = SavedEntry(NewPatient("F", Date.Today.AddYears(-30)), NewPatient("F", Date.Today), "N")
+        InBrowser("?SlNo=" & slNo & "&PtIpOpStatus=OP",
+            Sub(page)
+                page.Send("Page.enable")
+                page.Evaluate("document.getElementById('BtnCancel').click()")
+                page.WaitFor("document.getElementById('divMessage') != null")
+                Assert.Contains("Cancel Confirmation" & vbLf & vbLf & "Do you want to delete ?", page.Dialogs)
+                Assert.Equal("Info: Data deleted successfully", CStr(page.Evaluate("$('#divMessage').text()")))
+            End Sub)
+    End Sub
+
+    ''' <summary>Opens the page (signed in) in a new headless Chromium, runs the steps, and checks no script error was thrown.</summary>
+    Private Shared Sub InBrowser(query As String, steps As Action(Of DevTools))
         Dim profile = Path.Combine(Path.GetTempPath(), "be-chromium-" & Guid.NewGuid().ToString("N"))
         Dim chrome = Process.Start(New ProcessStartInfo("chromium",
             "--headless --no-sandbox --disable-gpu --disable-quic --no-first-run --disable-background-networking " &
@@ -23,12 +47,10 @@ Public Class BrowserTests
         Try
             Using page As New DevTools(profile)
                 page.Send("Runtime.enable")
-                page.Send("Page.navigate", New With {.url = PageClient.BaseUrl & "/SignIn.aspx?user=U1&ho=H1&ReturnUrl=" & PageClient.PagePath})
+                page.Send("Page.navigate", New With {.url = PageClient.BaseUrl & "/SignIn.aspx?user=U1&ho=H1&ReturnUrl=" &
+                    WebUtility.UrlEncode(PageClient.PagePath & query)})
                 page.WaitFor("location.pathname == '" & PageClient.PagePath & "' && document.readyState == 'complete' && typeof ShowError == 'function'")
-                page.Evaluate("document.getElementById('txtPatientNo').value = ''; document.getElementById('btnSave').click()")
-                page.WaitFor("document.getElementById('divMessage') != null")
-                Assert.Equal("Warning: Please enter patient ID", CStr(page.Evaluate("$('#divMessage').text()")))
-                Assert.True(CBool(page.Evaluate("$('#divMessage').is(':visible')")))
+                steps(page)
                 Assert.Empty(page.Exceptions)
             End Using
         Finally
@@ -41,13 +63,16 @@ Public Class BrowserTests
         End Try
     End Sub
 
+
     ''' <summary>One page target of the browser: sends commands and keeps the script errors it reports.</summary>
-    Private Class DevTools
+    Friend Class DevTools
         Implements IDisposable
         Private ReadOnly _socket As New ClientWebSocket()
         Private ReadOnly _json As New JavaScriptSerializer()
         Private _id As Integer
         Public ReadOnly Exceptions As New List(Of String)
+        ''' <summary>The questions (confirm) the page asked; each is answered yes.</summary>
+        Public ReadOnly Dialogs As New List(Of String)
 
         Public Sub New(profile As String)
             ' With port 0 Chromium picks a free port and writes it into DevToolsActivePort.
@@ -65,18 +90,26 @@ Public Class BrowserTests
 
         ''' <summary>Sends a command and reads messages up to its answer, keeping Runtime.exceptionThrown events.</summary>
         Public Function Send(method As String, Optional params As Object = Nothing) As Object
-            _id += 1
-            Dim bytes = Encoding.UTF8.GetBytes(_json.Serialize(New With {.id = _id, .method = method, .params = If(params, New Object)}))
-            _socket.SendAsync(New ArraySegment(Of Byte)(bytes), WebSocketMessageType.Text, True, CancellationToken.None).Wait()
+            Dim id = Post(method, params)
             Do
                 Dim message = _json.DeserializeObject(Receive())
                 If message.ContainsKey("method") AndAlso message("method") = "Runtime.exceptionThrown" Then
                     Dim details = message("params")("exceptionDetails")
                     Exceptions.Add(If(details.ContainsKey("exception"), details("exception")("description"), details("text")))
-                ElseIf message.ContainsKey("id") AndAlso message("id") = _id Then
+                ElseIf message.ContainsKey("method") AndAlso message("method") = "Page.javascriptDialogOpening" Then
+                    Dialogs.Add(message("params")("message"))
+                    Post("Page.handleJavaScriptDialog", New With {.accept = True})
+                ElseIf message.ContainsKey("id") AndAlso message("id") = id Then
                     Return message
                 End If
             Loop
+        End Function
+
+        Private Function Post(method As String, params As Object) As Integer
+            _id += 1
+            Dim bytes = Encoding.UTF8.GetBytes(_json.Serialize(New With {.id = _id, .method = method, .params = If(params, New Object)}))
+            _socket.SendAsync(New ArraySegment(Of Byte)(bytes), WebSocketMessageType.Text, True, CancellationToken.None).Wait()
+            Return _id
         End Function
 
         Private Function Receive() As String
