@@ -37,6 +37,19 @@ Public Class BrowserTests
             End Sub)
     End Sub
 
+    <Fact>
+    Public Sub AdvanceQuestionYesGoesToAdvance()
+        InBrowser("?Module=IP",
+            Sub(page)
+                page.Send("Page.enable")
+                ' What btnSave_Click registers after a saved entry in Module=IP, with the mother's number left in the box.
+                page.Evaluate("$('#txtPatientNo').val('000123'); $('#divconfirmation1').text('Data saved Successfully.  Do you want to Enter  Advance?'); ShowAdvanceDialog();")
+                page.WaitFor("location.pathname == '/IP/IPAdvance.aspx'")
+                Assert.Equal("?from=BE&ptno=000123", CStr(page.Evaluate("location.search")))
+                Assert.Equal({"Data saved Successfully.  Do you want to Enter  Advance?"}, page.Dialogs)
+            End Sub)
+    End Sub
+
     ''' <summary>Opens the page (signed in) in a new headless Chromium, runs the steps, and checks no script error was thrown.</summary>
     Private Shared Sub InBrowser(query As String, steps As Action(Of DevTools))
         Dim profile = Path.Combine(Path.GetTempPath(), "be-chromium-" & Guid.NewGuid().ToString("N"))
