@@ -34,13 +34,27 @@ Namespace Cylaza.Mediware.CAS.SqlDataLayer
         End Function
 
         Friend Function Scalar(ByVal sql As String, ByVal ParamArray args() As Object) As Object
-            Using con As NpgsqlConnection = Open(), cmd As NpgsqlCommand = Command(con, Nothing, sql, args)
+            Using con As NpgsqlConnection = Open()
+                Return Scalar(con, Nothing, sql, args)
+            End Using
+        End Function
+
+        ''' <summary>As Scalar, on an open connection, within transaction tx.</summary>
+        Friend Function Scalar(ByVal con As NpgsqlConnection, ByVal tx As NpgsqlTransaction, ByVal sql As String, ByVal args() As Object) As Object
+            Using cmd As NpgsqlCommand = Command(con, tx, sql, args)
                 Return cmd.ExecuteScalar()
             End Using
         End Function
 
         Friend Function Execute(ByVal sql As String, ByVal ParamArray args() As Object) As Integer
-            Using con As NpgsqlConnection = Open(), cmd As NpgsqlCommand = Command(con, Nothing, sql, args)
+            Using con As NpgsqlConnection = Open()
+                Return Execute(con, Nothing, sql, args)
+            End Using
+        End Function
+
+        ''' <summary>As Execute, on an open connection, within transaction tx.</summary>
+        Friend Function Execute(ByVal con As NpgsqlConnection, ByVal tx As NpgsqlTransaction, ByVal sql As String, ByVal args() As Object) As Integer
+            Using cmd As NpgsqlCommand = Command(con, tx, sql, args)
                 Return cmd.ExecuteNonQuery()
             End Using
         End Function

@@ -50,16 +50,16 @@ Namespace Cylaza.Mediware.CAS.Domain
                 If mode = "E" Then
                     slNo = CInt(b.rmSlNo)
                     ' The mother's details are locked while an entry is edited; the ID is kept when the form carries none.
-                    Dim n As Integer = Exec(con, tx, "UPDATE birth_entry SET brc_regno = @regno, brc_husband = @husband, brc_informedby = @informed, " &
+                    Dim n As Integer = Db.Execute(con, tx, "UPDATE birth_entry SET brc_regno = @regno, brc_husband = @husband, brc_informedby = @informed, " &
                                             "brn_total = @total, brn_live = @live, brn_pregduration = @dur, brd_reportdt = @reportdt, " &
                                             "id_code = coalesce(nullif(@id, ''), id_code), ipc_idnumber = @idno, us_code = @us, brd_editdate = @now " &
                                             "WHERE br_slno = @slno AND brc_cancel = 'N'", Join(header, {"slno", slNo}))
                     If n = 0 Then Return False
                     For Each table As String In {"birth_child", "birth_stillbirth", "birth_doctor"}
-                        Exec(con, tx, "DELETE FROM " & table & " WHERE br_slno = @slno", {"slno", slNo})
+                        Db.Execute(con, tx, "DELETE FROM " & table & " WHERE br_slno = @slno", {"slno", slNo})
                     Next
                 Else
-                    slNo = CInt(Value(con, tx, "INSERT INTO birth_entry (pt_no, ip_no, mh_code, brd_date, brc_regno, brc_husband, brc_informedby, " &
+                    slNo = CInt(Db.Scalar(con, tx, "INSERT INTO birth_entry (pt_no, ip_no, mh_code, brd_date, brc_regno, brc_husband, brc_informedby, " &
                                       "brn_total, brn_live, brn_pregduration, brd_reportdt, brn_age, bd_code, rl_code, pt_code, id_code, ipc_idnumber, " &
                                       "rt_code, us_code, brd_entrydate) VALUES (@ptno, @ipno, @ho, @brdate, @regno, @husband, @informed, @total, @live, " &
                                       "@dur, @reportdt, @age, @bd, @rl, @pt, @id, @idno, @rt, @us, @now) RETURNING br_slno", header))
@@ -70,7 +70,7 @@ Namespace Cylaza.Mediware.CAS.Domain
                     i += 1
                     Dim childNo As String = c.childPtNo
                     If childNo = "" Then childNo = RegisterNewborn(con, tx, b, c)
-                    Exec(con, tx, "INSERT INTO birth_child (br_slno, bc_slno, pt_no, sa_code, brc_name, brc_sex, brd_date, rs_code, dl_code, dt_code, " &
+                    Db.Execute(con, tx, "INSERT INTO birth_child (br_slno, bc_slno, pt_no, sa_code, brc_name, brc_sex, brd_date, rs_code, dl_code, dt_code, " &
                          "brn_weight, brn_apgarscore, gv_code, pr_code, brc_primdelivery) VALUES (@slno, @i, @ptno, @sa, @name, @sex, @brdate, @rs, " &
                          "@dl, @dt, @weight, @apgar, @gv, @pr, @prim)",
                          {"slno", slNo, "i", i, "ptno", childNo, "sa", c.childSaCode, "name", Unq(c.childName), "sex", c.brcSex, "brdate", c.brdDate,
@@ -82,7 +82,7 @@ Namespace Cylaza.Mediware.CAS.Domain
                 i = 0
                 For Each s As BirthRegDto In sbirthList
                     i += 1
-                    Exec(con, tx, "INSERT INTO birth_stillbirth (br_slno, bs_slno, brd_date, brc_sex, brc_cause, ic_code, do_code) " &
+                    Db.Execute(con, tx, "INSERT INTO birth_stillbirth (br_slno, bs_slno, brd_date, brc_sex, brc_cause, ic_code, do_code) " &
                          "VALUES (@slno, @i, @brdate, @sex, @cause, @ic, @do)",
                          {"slno", slNo, "i", i, "brdate", s.brdDate, "sex", s.brcSex, "cause", Unq(s.brCause), "ic", s.IcCode, "do", s.DoCode})
                 Next
@@ -90,7 +90,7 @@ Namespace Cylaza.Mediware.CAS.Domain
                 i = 0
                 For Each doCode As String In doctList
                     i += 1
-                    Exec(con, tx, "INSERT INTO birth_doctor (br_slno, bd_slno, do_code) VALUES (@slno, @i, @do)", {"slno", slNo, "i", i, "do", doCode})
+                    Db.Execute(con, tx, "INSERT INTO birth_doctor (br_slno, bd_slno, do_code) VALUES (@slno, @i, @do)", {"slno", slNo, "i", i, "do", doCode})
                 Next
                 tx.Commit()
             End Using
@@ -207,8 +207,8 @@ Namespace Cylaza.Mediware.CAS.Domain
 
         ' Registers a newborn as a patient with the next patient number, from the mother's details.
         Private Function RegisterNewborn(ByVal con As NpgsqlConnection, ByVal tx As NpgsqlTransaction, ByVal b As BirthRegDto, ByVal c As BirthRegDto) As String
-            Dim ptNo As String = CStr(Value(con, tx, "SELECT lpad(nextval('patient_no_seq')::text, @w, '0')", {"w", Db.PatientNoWidth()}))
-            Exec(con, tx, "INSERT INTO patient (pt_no, sa_code, ptc_ptname, ptc_sex, ptd_dob, ptc_loadd1, ptc_loadd2, ptc_loadd3, ptc_loadd4, " &
+            Dim ptNo As String = CStr(Db.Scalar(con, tx, "SELECT lpad(nextval('patient_no_seq')::text, @w, '0')", {"w", Db.PatientNoWidth()}))
+            Db.Execute(con, tx, "INSERT INTO patient (pt_no, sa_code, ptc_ptname, ptc_sex, ptd_dob, ptc_loadd1, ptc_loadd2, ptc_loadd3, ptc_loadd4, " &
                  "ptc_mobile, ptc_mothername, ptc_guardian, ptc_type, ptc_ent, ptc_nationality, rl_code, mh_code, us_code, ptd_regdate) " &
                  "VALUES (@ptno, @sa, @name, @sex, @dob, @a1, @a2, @a3, @a4, @mobile, @mother, @guardian, @type, @ent, @nat, @rl, @ho, @us, @now)",
                  {"ptno", ptNo, "sa", c.childSaCode, "name", Unq(c.childName), "sex", c.brcSex, "dob", c.brdDate.Date,
@@ -220,28 +220,16 @@ Namespace Cylaza.Mediware.CAS.Domain
 
         ' Admits a child (new IP number) to its bed, and marks the bed occupied.
         Private Sub AdmitChild(ByVal con As NpgsqlConnection, ByVal tx As NpgsqlTransaction, ByVal b As BirthRegDto, ByVal c As BirthRegDto, ByVal ptNo As String, ByVal slNo As Integer)
-            Dim ipNo As String = CStr(Value(con, tx, "SELECT 'IP' || lpad(nextval('ip_no_seq')::text, 6, '0')", {}))
+            Dim ipNo As String = CStr(Db.Scalar(con, tx, "SELECT 'IP' || lpad(nextval('ip_no_seq')::text, 6, '0')", {}))
             Dim now As Date = Date.Now
-            Exec(con, tx, "INSERT INTO ipadmission (ip_no, pt_no, mh_code, ipd_date, ipc_status, do_code, adc_code, rs_code, ipc_diagnosis, " &
+            Db.Execute(con, tx, "INSERT INTO ipadmission (ip_no, pt_no, mh_code, ipd_date, ipc_status, do_code, adc_code, rs_code, ipc_diagnosis, " &
                  "bd_code, rt_code, rc_code, br_slno, us_code) VALUES (@ipno, @ptno, @ho, @now, '', @do, @adc, @rs, @diag, @bd, @rt, @rc, @slno, @us)",
                  {"ipno", ipNo, "ptno", ptNo, "ho", b.MHCode, "now", now, "do", c.DoCode, "adc", c.ipc_AdmitTypeCode, "rs", c.rsCode,
                   "diag", c.ipc_Diagnosis, "bd", c.BdCode, "rt", c.AdmRTCode, "rc", c.RcCode, "slno", slNo, "us", b.UserCode})
-            Exec(con, tx, "UPDATE bed SET bdc_status = 'O' WHERE bd_code = @bd", {"bd", c.BdCode})
-            Exec(con, tx, "INSERT INTO bed_occupancy (bd_code, ip_no, rmd_occupdate, rmc_occuptype, rmc_occupby) VALUES (@bd, @ipno, @now, @type, @by)",
+            Db.Execute(con, tx, "UPDATE bed SET bdc_status = 'O' WHERE bd_code = @bd", {"bd", c.BdCode})
+            Db.Execute(con, tx, "INSERT INTO bed_occupancy (bd_code, ip_no, rmd_occupdate, rmc_occuptype, rmc_occupby) VALUES (@bd, @ipno, @now, @type, @by)",
                  {"bd", c.BdCode, "ipno", ipNo, "now", now, "type", b.rmcOccupType, "by", b.rmcOccupBy})
         End Sub
-
-        Private Shared Function Exec(ByVal con As NpgsqlConnection, ByVal tx As NpgsqlTransaction, ByVal sql As String, ByVal args() As Object) As Integer
-            Using cmd As NpgsqlCommand = Db.Command(con, tx, sql, args)
-                Return cmd.ExecuteNonQuery()
-            End Using
-        End Function
-
-        Private Shared Function Value(ByVal con As NpgsqlConnection, ByVal tx As NpgsqlTransaction, ByVal sql As String, ByVal args() As Object) As Object
-            Using cmd As NpgsqlCommand = Db.Command(con, tx, sql, args)
-                Return cmd.ExecuteScalar()
-            End Using
-        End Function
 
         Private Shared Function Join(ByVal a() As Object, ByVal b() As Object) As Object()
             Dim all As New List(Of Object)(a)
