@@ -33,6 +33,13 @@ Friend Module Data
         Return ip
     End Function
 
+    ''' <summary>A female patient of 30 with an admission in H1 open since yesterday (its IP number in ipNo).</summary>
+    Friend Function AdmittedMother(Optional ByRef ipNo As String = Nothing) As String
+        Dim mother As String = NewPatient("F", Date.Today.AddYears(-30))
+        ipNo = Admit(mother, Date.Today.AddDays(-1))
+        Return mother
+    End Function
+
     Friend Function Header(ByVal mother As String, ByVal ipNo As String) As BirthRegDto
         Return New BirthRegDto With {.PtNo = mother, .PatIpno = ipNo, .MHCode = "H1", .PtDate = Date.Today, .brcRegNo = "R" & mother,
             .BrcHusband = "Husband " & mother, .Ptc_Guardian = "Husband " & mother, .brcInformedBy = "Nurse", .BrnTotal = "3", .BrnLive = "2",
@@ -60,8 +67,8 @@ Friend Module Data
     End Function
 
     ''' <summary>Saves a new entry (one existing child, no admission, no still birth, doctor D1) and gives its serial.</summary>
-    Friend Function SavedEntry(ByVal mother As String, ByVal childNo As String, ByVal primary As String) As Integer
-        Dim h As BirthRegDto = Header(mother, "")
+    Friend Function SavedEntry(ByVal mother As String, ByVal childNo As String, ByVal primary As String, Optional ByVal ipNo As String = "") As Integer
+        Dim h As BirthRegDto = Header(mother, ipNo)
         h.BrnTotal = "1"
         h.BrnLive = "1"
         Assert.True(New IPAdmissionBLL().SaveBirthEntry(h, List(), List(Child(childNo, primary)), Doctors("D1"), "S"))

@@ -9,22 +9,8 @@ Public Class ChildTests
     Private Const Child As String = "rptChildDetails"
     Private Const Still As String = "rptStillBirth"
 
-    Private Shared Function SignedIn(Optional query As String = "") As PageClient
-        Dim page As New PageClient()
-        page.SignIn()
-        page.Open(query)
-        Return page
-    End Function
-
-    ''' <summary>Full posted name of a control of the grid's entry (footer) row, or of row N (1-based).</summary>
-    Private Shared Function Cell(page As PageClient, grid As String, id As String, Optional row As Integer = 0) As String
-        If row > 0 Then Return grid & "$ctl" & row.ToString("00") & "$" & id
-        Dim found = Regex.Matches(page.Html, "name=""(" & grid & "\$ctl\d+\$" & id & ")""")
-        Return found(found.Count - 1).Groups(1).Value
-    End Function
-
     Private Shared Sub SetCell(page As PageClient, grid As String, id As String, text As String)
-        page.SetValue(Cell(page, grid, id), text)
+        page.SetValue(page.GridField(grid, id), text)
     End Sub
 
     Private Shared Function Warning(page As PageClient) As String
@@ -38,9 +24,8 @@ Public Class ChildTests
 
     ''' <summary>Opens the page and searches an admitted mother (admitted yesterday) with the given counts.</summary>
     Private Shared Function WithMother(total As String, live As String, Optional ByRef mother As String = Nothing, Optional query As String = "") As PageClient
-        mother = NewPatient("F", Date.Today.AddYears(-30))
-        Admit(mother, Date.Today.AddDays(-1))
-        Dim page = SignedIn(query)
+        mother = AdmittedMother()
+        Dim page = PageClient.SignedIn(query)
         page.SetValue("txtPatientNo", mother)
         page.Click("btnSearchPatient")
         page.SetValue("txtHusband", "Husband")
@@ -64,11 +49,11 @@ Public Class ChildTests
     End Function
 
     Private Shared Sub AddRow(page As PageClient, grid As String)
-        page.Click(Cell(page, grid, "ImbtnFootAddRow"), image:=True)
+        page.Click(page.GridField(grid, "ImbtnFootAddRow"), image:=True)
     End Sub
 
     Private Shared Sub RowCommand(page As PageClient, grid As String, button As String, row As Integer)
-        page.Click(Cell(page, grid, button, row), image:=True)
+        page.Click(page.GridField(grid, button, row), image:=True)
     End Sub
 
     Private Shared Sub AddDoctor(page As PageClient)
@@ -87,18 +72,13 @@ Public Class ChildTests
 
     ''' <summary>An entry saved through the library: the mother admitted (ipNo), one existing child.</summary>
     Private Shared Function StoredEntry(ByRef mother As String, ByRef ipNo As String, ByRef childNo As String) As Integer
-        mother = NewPatient("F", Date.Today.AddYears(-30))
-        ipNo = Admit(mother, Date.Today.AddDays(-1))
+        mother = AdmittedMother(ipNo)
         childNo = NewPatient("F", Date.Today)
-        Dim h = Header(mother, ipNo)
-        h.BrnTotal = "1"
-        h.BrnLive = "1"
-        Assert.True(New IPAdmissionBLL().SaveBirthEntry(h, List(), List(Data.Child(childNo, "N")), Doctors("D1"), "S"))
-        Return LastEntry(mother)
+        Return SavedEntry(mother, childNo, "N", ipNo)
     End Function
 
     Private Shared Function OpenEntry(slNo As Integer, ipNo As String) As PageClient
-        Return SignedIn("?SlNo=" & slNo & "&PtIpOpStatus=IP&IpNo=" & ipNo)
+        Return PageClient.SignedIn("?SlNo=" & slNo & "&PtIpOpStatus=IP&IpNo=" & ipNo)
     End Function
 
     ' ---- One test a job ----------------------------------------------------------------------
@@ -115,7 +95,7 @@ Public Class ChildTests
         Assert.Null(page.Tag("ChildFooterRow"))
 
         RowCommand(page, Child, "ImbtnEditRow", 1)
-        Assert.Equal(first, page.Value(Cell(page, Child, "txtFooterPatientNo")))
+        Assert.Equal(first, page.Value(page.GridField(Child, "txtFooterPatientNo")))
         SetCell(page, Child, "txtweight", "3.4")
         AddRow(page, Child)
         Assert.Equal({"3.4", "2.9"}, page.Values("hidWeight"))
@@ -126,9 +106,9 @@ Public Class ChildTests
         Assert.Equal({"1"}, page.Values("hdSlNo"))
 
         FillChild(page)
-        page.Click(Cell(page, Child, "ImbtnFootClear"), image:=True)
+        page.Click(page.GridField(Child, "ImbtnFootClear"), image:=True)
         For Each id In {"txtFooterPatientNo", "txtChildBdate", "txtReason", "txtweight", "txtChildMomName"}
-            Assert.Equal("", page.Value(Cell(page, Child, id)))
+            Assert.Equal("", page.Value(page.GridField(Child, id)))
         Next
         Assert.Equal({second}, page.Values("hdPatientNo"))
     End Sub
@@ -149,10 +129,10 @@ Public Class ChildTests
         page.SetValue("hdnAdmtypeCode", "NB")
         page.SetValue("txtDiagnosis", "Jaundice")
         page.Click("btnAdmSave")
-        Assert.Equal("T", page.Value(Cell(page, Child, "hdfooterAdmStatus")))
-        Assert.Equal("D2", page.Value(Cell(page, Child, "hdFooterAdmDoctor")))
-        Assert.Equal("B3", page.Value(Cell(page, Child, "hdFooterAdmChildBdCode")))
-        Assert.Equal("Jaundice", page.Value(Cell(page, Child, "hdFooterAdmDiagnosis")))
+        Assert.Equal("T", page.Value(page.GridField(Child, "hdfooterAdmStatus")))
+        Assert.Equal("D2", page.Value(page.GridField(Child, "hdFooterAdmDoctor")))
+        Assert.Equal("B3", page.Value(page.GridField(Child, "hdFooterAdmChildBdCode")))
+        Assert.Equal("Jaundice", page.Value(page.GridField(Child, "hdFooterAdmDiagnosis")))
 
         ' The row carries the admission, and NewAdmission shows it again from the row.
         AddRow(page, Child)
@@ -176,7 +156,7 @@ Public Class ChildTests
         Assert.Equal({"Cord", "Hypoxia"}, page.Values("hdStillBirthCause"))
 
         RowCommand(page, Still, "ImbtnEditRow", 1)
-        Assert.Equal("Cord", page.Value(Cell(page, Still, "txtSBCauseOfDeath")))
+        Assert.Equal("Cord", page.Value(page.GridField(Still, "txtSBCauseOfDeath")))
         SetCell(page, Still, "txtSBCauseOfDeath", "Infection")
         AddRow(page, Still)
         Assert.Equal({"Infection", "Hypoxia"}, page.Values("hdStillBirthCause"))
@@ -186,9 +166,9 @@ Public Class ChildTests
         Assert.Equal({"1"}, page.Values("hdStillBirthSlNo"))
 
         FillStillBirth(page, "Other")
-        page.Click(Cell(page, Still, "ImbtnFootClear"), image:=True)
-        Assert.Equal("", page.Value(Cell(page, Still, "txtSBCauseOfDeath")))
-        Assert.Equal("", page.Value(Cell(page, Still, "hdfooterDoctorCode")))
+        page.Click(page.GridField(Still, "ImbtnFootClear"), image:=True)
+        Assert.Equal("", page.Value(page.GridField(Still, "txtSBCauseOfDeath")))
+        Assert.Equal("", page.Value(page.GridField(Still, "hdfooterDoctorCode")))
     End Sub
 
     <Fact>
@@ -293,7 +273,7 @@ Public Class ChildTests
             Tuple.Create("txtapgarscore", "11", "Baby Apgar score Must be in between 0 and 10")}
         For Each c In cases
             FillChild(page)
-            Dim field = If(c.Item1 = "txtLiveBirth", c.Item1, Cell(page, Child, c.Item1))
+            Dim field = If(c.Item1 = "txtLiveBirth", c.Item1, page.GridField(Child, c.Item1))
             page.SetValue(field, c.Item2)
             AddRow(page, Child)
             Assert.Equal(c.Item3, Warning(page))
@@ -301,7 +281,7 @@ Public Class ChildTests
             page.SetValue("txtLiveBirth", "2")
         Next
         ' A value out of the norms is cleared for entry again.
-        Assert.Equal("", page.Value(Cell(page, Child, "txtapgarscore")))
+        Assert.Equal("", page.Value(page.GridField(Child, "txtapgarscore")))
     End Sub
 
     <Fact>
@@ -331,15 +311,14 @@ Public Class ChildTests
         Assert.Equal("Child already added", Warning(page))
         Assert.Empty(page.Values("hdPatientNo"))
 
-        Dim other = NewPatient("F", Date.Today.AddYears(-30))
-        Admit(other, Date.Today.AddDays(-1))
+        Dim other = AdmittedMother()
         SavedEntry(other, NewPatient("F", Date.Today), "Y")
-        page = SignedIn()
+        page = PageClient.SignedIn()
         page.SetValue("txtPatientNo", other)
         page.Click("btnSearchPatient")
         page.SetValue("txtLiveBirth", "1")
         FillChild(page)
-        page.Fields(Cell(page, Child, "cbprimary")) = "on"
+        page.Fields(page.GridField(Child, "cbprimary")) = "on"
         AddRow(page, Child)
         Assert.Equal("Primary Delivery is Already Marked for this Patient ", Warning(page))
         Assert.Empty(page.Values("hdPatientNo"))

@@ -3,27 +3,13 @@ Imports System.IO
 ''' <summary>Jobs 1-6 and 13-17 of ../shared/JOBS.md, through the running page (./start.sh).</summary>
 Public Class JobTests
 
-    Private Shared Function SignedIn(Optional query As String = "", Optional hoCode As String = "H1") As PageClient
-        Dim client As New PageClient()
-        client.SignIn("U1", hoCode)
-        client.Open(query)
-        Return client
-    End Function
-
-    ''' <summary>A female patient of 30 with an admission open since yesterday.</summary>
-    Private Shared Function AdmittedMother(ByRef ipNo As String) As String
-        Dim mother = NewPatient("F", Date.Today.AddYears(-30))
-        ipNo = Admit(mother, Date.Today.AddDays(-1))
-        Return mother
-    End Function
-
     Private Shared Function Warned(page As PageClient, message As String) As Boolean
         Return page.HasScript("ShowError('Warning','" & message & "');")
     End Function
 
     <Fact>
     Public Sub OpenPage_FillsTheFormFromSettings()
-        Dim page = SignedIn()
+        Dim page = PageClient.SignedIn()
         Dim today = Date.Now.ToString("dd/MM/yyyy")
         Assert.Equal(today, page.Value("lblDate"))
         Assert.Equal(today, page.Value("txtauthorityinformed"))
@@ -46,7 +32,7 @@ Public Class JobTests
         anonymous.Open()
         Assert.StartsWith("/SignIn.aspx", anonymous.Location)
 
-        Dim page = SignedIn("?CallFrom=NS")
+        Dim page = PageClient.SignedIn("?CallFrom=NS")
         Assert.Null(page.Tag("titile"))
         Assert.Null(page.Tag("DivRightCloseButton11"))
     End Sub
@@ -55,7 +41,7 @@ Public Class JobTests
     Public Sub OpenWithPtno_LoadsTheMother()
         Dim ipNo As String = Nothing
         Dim mother = AdmittedMother(ipNo)
-        Dim page = SignedIn("?ptno=" & CInt(mother))
+        Dim page = PageClient.SignedIn("?ptno=" & CInt(mother))
         Assert.Equal(mother, page.Value("txtPatientNo"))
         Assert.Equal("Test " & mother, page.Value("txtName"))
         Assert.Equal(ipNo, page.Value("hdnMotherIpNo"))
@@ -65,7 +51,7 @@ Public Class JobTests
     Public Sub SearchPatient_FillsTheMothersDetails()
         Dim ipNo As String = Nothing
         Dim mother = AdmittedMother(ipNo)
-        Dim page = SignedIn()
+        Dim page = PageClient.SignedIn()
         page.SetValue("txtPatientNo", " " & CInt(mother).ToString())
         page.Click("btnSearchPatient")
         Assert.Equal(mother, page.Value("txtPatientNo"))
@@ -79,7 +65,6 @@ Public Class JobTests
 
     <Fact>
     Public Sub SearchPatient_RefusesWhoCannotBeTheMother()
-        Dim ipNo As String = Nothing
         Dim male = NewPatient("M", Date.Today.AddYears(-30))
         Admit(male, Date.Today.AddDays(-1))
         Dim girl = NewPatient("F", Date.Today.AddYears(-16))
@@ -87,7 +72,7 @@ Public Class JobTests
         Dim notAdmitted = NewPatient("F", Date.Today.AddYears(-30))
         Dim discharged = NewPatient("F", Date.Today.AddYears(-30))
         Admit(discharged, Date.Today.AddDays(-5), Date.Today.AddDays(-2))
-        Dim blocked = AdmittedMother(ipNo)
+        Dim blocked = AdmittedMother()
         Scalar("INSERT INTO patient_message (pt_no, descr) VALUES (@p0, 'Linked to another record')", blocked)
 
         Dim cases = {
@@ -98,7 +83,7 @@ Public Class JobTests
             Tuple.Create("999999", "ShowError('Warning','Patient not found');"),
             Tuple.Create(blocked, "'Linked to another record');")}
         For Each refusal In cases
-            Dim page = SignedIn()
+            Dim page = PageClient.SignedIn()
             page.SetValue("txtPatientNo", refusal.Item1)
             page.Click("btnSearchPatient")
             Assert.True(page.HasScript(refusal.Item2), refusal.Item2)
@@ -110,7 +95,7 @@ Public Class JobTests
     <Fact>
     Public Sub SearchPatient_FromOutPatientsNeedsNoAdmission()
         Dim outPatient = NewPatient("F", Date.Today.AddYears(-30))
-        Dim page = SignedIn("?Module=OP")
+        Dim page = PageClient.SignedIn("?Module=OP")
         page.SetValue("txtPatientNo", outPatient)
         page.Click("btnSearchPatient")
         Assert.Equal("Test " & outPatient, page.Value("txtName"))
@@ -120,19 +105,12 @@ Public Class JobTests
     Private Shared Sub AddDoctor(page As PageClient, name As String, code As String)
         page.SetValue("txtFooterDoctor", name)
         page.SetValue("hdndocode", code)
-        page.Click("rptDOctor$" & FooterOf(page, "rptDOctor") & "$ImbtnFootAddRow", True)
+        page.Click(page.GridField("rptDOctor", "ImbtnFootAddRow"), True)
     End Sub
-
-    ''' <summary>The naming container of a grid's entry (footer) row, e.g. ctl03.</summary>
-    Private Shared Function FooterOf(page As PageClient, grid As String) As String
-        Dim entryField = page.Fields.Keys.First(Function(k) k.StartsWith(grid & "$") AndAlso
-            (k.EndsWith("$txtFooterDoctor") OrElse k.EndsWith("$txtFooterPatientNo") OrElse k.EndsWith("$txtSBDate")))
-        Return entryField.Split("$"c)(1)
-    End Function
 
     <Fact>
     Public Sub DoctorsGrid_AddEditDeleteClear()
-        Dim page = SignedIn()
+        Dim page = PageClient.SignedIn()
         AddDoctor(page, "", "")
         Assert.True(Warned(page, "Please select doctor name"))
         Assert.Empty(page.Values("hidDocName"))
@@ -152,7 +130,7 @@ Public Class JobTests
         Assert.Equal({"1"}, page.Values("hdDoctorSlNo"))
 
         page.SetValue("txtFooterDoctor", "Dr. Half typed")
-        page.Click("rptDOctor$" & FooterOf(page, "rptDOctor") & "$ImbtnFootClear", True)
+        page.Click(page.GridField("rptDOctor", "ImbtnFootClear"), True)
         Assert.Equal("", page.Value("txtFooterDoctor"))
         Assert.Equal({"Dr. Ravi Kumar"}, page.Values("hidDocName"))
     End Sub
@@ -160,7 +138,7 @@ Public Class JobTests
     <Fact>
     Public Sub CheckChildNumber_FillsTheEntryRow()
         Dim child = NewPatient("F", Date.Today)
-        Dim page = SignedIn()
+        Dim page = PageClient.SignedIn()
         page.SetValue("txtFooterPatientNo", CInt(child).ToString())
         page.Click("btnCheckPtno")
         Assert.Equal(child, page.Value("txtFooterPatientNo"))
@@ -172,8 +150,7 @@ Public Class JobTests
 
     <Fact>
     Public Sub CheckChildNumber_RefusesOrAsks()
-        Dim ipNo As String = Nothing
-        Dim mother = AdmittedMother(ipNo)
+        Dim mother = AdmittedMother()
         Dim savedChild = NewPatient("F", Date.Today)
         SavedEntry(NewPatient("F", Date.Today.AddYears(-30)), savedChild, "N")
         Dim olderChild = NewPatient("M", Date.Today.AddYears(-3))
@@ -183,14 +160,14 @@ Public Class JobTests
             Tuple.Create(savedChild, "ShowError('Warning','Child already added');"),
             Tuple.Create("999999", "ShowError('Warning','Invalid patient number');")}
         For Each refusal In cases
-            Dim page = SignedIn("?ptno=" & mother)
+            Dim page = PageClient.SignedIn("?ptno=" & mother)
             page.SetValue("txtFooterPatientNo", refusal.Item1)
             page.Click("btnCheckPtno")
             Assert.True(page.HasScript(refusal.Item2), refusal.Item2)
             Assert.Equal("", page.Value("txtFooterPatientNo"))
         Next
 
-        Dim asked = SignedIn("?ptno=" & mother)
+        Dim asked = PageClient.SignedIn("?ptno=" & mother)
         asked.SetValue("txtFooterPatientNo", olderChild)
         asked.Click("btnCheckPtno")
         Assert.True(asked.HasScript("UserMesgBox('Child age is greater than 1 years. Do you want to proceed ?'"))
@@ -199,9 +176,8 @@ Public Class JobTests
 
     <Fact>
     Public Sub NewBornDetails_FromTheHospitalsSalutation()
-        Dim ipNo As String = Nothing
-        Dim mother = AdmittedMother(ipNo)
-        Dim page = SignedIn("?ptno=" & mother)
+        Dim mother = AdmittedMother()
+        Dim page = PageClient.SignedIn("?ptno=" & mother)
         page.Click("btnLoadNewPatientdetails")
         Assert.Equal("Baby", page.Value("txtSalutaion"))
         Assert.Equal("BB", page.Value("hdSalutationCode"))
@@ -209,15 +185,14 @@ Public Class JobTests
         Assert.Contains("class=""Mandatory""", page.Tag("txtapgarscore"))
         Assert.DoesNotContain("Mandatory", page.Tag("txtgravida"))
 
-        Dim elsewhere = SignedIn(hoCode:="H9")
+        Dim elsewhere = PageClient.SignedIn(hoCode:="H9")
         elsewhere.Click("btnLoadNewPatientdetails")
         Assert.True(Warned(elsewhere, "Set Newborn child Salutation"))
     End Sub
 
     <Fact>
     Public Sub Clear_EmptiesTheFormAndReloads()
-        Dim ipNo As String = Nothing
-        Dim page = SignedIn("?ptno=" & AdmittedMother(ipNo))
+        Dim page = PageClient.SignedIn("?ptno=" & AdmittedMother())
         page.Click("BtnClear")
         Assert.True(page.HasScript("window.location.href = 'BirthEntry.aspx';"))
         Assert.Equal("", page.Value("txtPatientNo"))
@@ -230,7 +205,7 @@ Public Class JobTests
                           Tuple.Create("?CallFrom=NS", "BirthEntrySearch.aspx?From=NS&Module=NS"),
                           Tuple.Create("?Module=OP", "BirthEntrySearch.aspx?From=CA"),
                           Tuple.Create("", "BirthEntrySearch.aspx")}
-            Dim page = SignedIn(pair.Item1)
+            Dim page = PageClient.SignedIn(pair.Item1)
             page.FollowRedirects = False
             page.Click("btnSearch")
             Assert.EndsWith("/IP/" & pair.Item2, page.Location)
@@ -256,7 +231,7 @@ Public Class JobTests
         Dim slNo = LastEntry(mother)
         Dim childIp = CStr(Scalar("SELECT ip_no FROM ipadmission WHERE br_slno = @p0", slNo))
 
-        Dim page = SignedIn()
+        Dim page = PageClient.SignedIn()
         Dim json = page.PostJson(PageClient.PagePath & "/GetChildAdmissionDetails",
                                  "{""paramData"":{""slno"":""" & slNo & """,""ipno"":""" & childIp & """}}")
         Assert.Contains("""Doc_Name"":""Dr. Ravi Kumar""", json)
@@ -269,9 +244,9 @@ Public Class JobTests
     Public Sub FailureInAHandler_IsLoggedAndThePageCarriesOn()
         Dim log = "/tmp/birthentry-log/BirthEntry.log"
         Dim before = If(File.Exists(log), New FileInfo(log).Length, 0)
-        Dim page = SignedIn()
+        Dim page = PageClient.SignedIn()
         page.SetValue("txtConfinement", "")
-        page.Click("rptStillBirth$" & FooterOf(page, "rptStillBirth") & "$ImbtnFootAddRow", True)
+        page.Click(page.GridField("rptStillBirth", "ImbtnFootAddRow"), True)
         Assert.Contains("rptStillBirth", page.Html)
         Using reader As New StreamReader(New FileStream(log, FileMode.Open, FileAccess.Read, FileShare.ReadWrite))
             reader.BaseStream.Seek(before, SeekOrigin.Begin)

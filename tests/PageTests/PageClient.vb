@@ -24,6 +24,14 @@ Public Class PageClient
         GetPage("/SignIn.aspx?user=" & user & "&ho=" & hoCode & "&ReturnUrl=" & WebUtility.UrlEncode(PagePath))
     End Sub
 
+    ''' <summary>A new client signed in through the stand-in, with the page opened.</summary>
+    Public Shared Function SignedIn(Optional query As String = "", Optional hoCode As String = "H1") As PageClient
+        Dim page As New PageClient()
+        page.SignIn("U1", hoCode)
+        page.Open(query)
+        Return page
+    End Function
+
     Public Function Open(Optional query As String = "") As String
         Return GetPage(PagePath & query)
     End Function
@@ -161,6 +169,13 @@ Public Class PageClient
         Fields(name) = text
         _disabled.Remove(name)
     End Sub
+
+    ''' <summary>Full posted name of a control of the grid's entry (footer) row, or of row N (1-based).</summary>
+    Public Function GridField(grid As String, id As String, Optional row As Integer = 0) As String
+        If row > 0 Then Return grid & "$ctl" & row.ToString("00") & "$" & id
+        Dim found = Regex.Matches(Html, "name=""(" & grid & "\$ctl\d+\$" & id & ")""")
+        Return found(found.Count - 1).Groups(1).Value
+    End Function
 
     ''' <summary>The opening tag of the element whose id is ID or ends with _ID.</summary>
     Public Function Tag(id As String) As String
