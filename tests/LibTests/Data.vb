@@ -33,10 +33,10 @@ Friend Module Data
         Return ip
     End Function
 
-    ''' <summary>A female patient of 30 with an admission in H1 open since yesterday (its IP number in ipNo).</summary>
+    ''' <summary>A female patient of 30 with an admission in H1 admitted two hours ago, bed B1, doctor D1 (its IP number in ipNo).</summary>
     Friend Function AdmittedMother(Optional ByRef ipNo As String = Nothing) As String
         Dim mother As String = NewPatient("F", Date.Today.AddYears(-30))
-        ipNo = Admit(mother, Date.Today.AddDays(-1))
+        ipNo = Admit(mother, Date.Now.AddHours(-2))
         Return mother
     End Function
 

@@ -9,11 +9,11 @@ Public Class ChildTests
     Private Const Child As String = "rptChildDetails"
     Private Const Still As String = "rptStillBirth"
 
-    Private Shared Sub SetCell(page As PageClient, grid As String, id As String, text As String)
+    Friend Shared Sub SetCell(page As PageClient, grid As String, id As String, text As String)
         page.SetValue(page.GridField(grid, id), text)
     End Sub
 
-    Private Shared Function Warning(page As PageClient) As String
+    Friend Shared Function Warning(page As PageClient) As String
         Dim m = Regex.Match(page.Html, "ShowError\('Warning',\s*'([^']*)'\)")
         Return If(m.Success, m.Groups(1).Value, "")
     End Function
@@ -22,8 +22,8 @@ Public Class ChildTests
         Return at.ToString("dd/MM/yyyy hh:mm:ss tt", CultureInfo.InvariantCulture)
     End Function
 
-    ''' <summary>Opens the page and searches an admitted mother (admitted yesterday) with the given counts.</summary>
-    Private Shared Function WithMother(total As String, live As String, Optional ByRef mother As String = Nothing, Optional query As String = "") As PageClient
+    ''' <summary>Opens the page and searches an admitted mother (admitted two hours ago) with the given counts.</summary>
+    Friend Shared Function WithMother(total As String, live As String, Optional ByRef mother As String = Nothing, Optional query As String = "") As PageClient
         mother = AdmittedMother()
         Dim page = PageClient.SignedIn(query)
         page.SetValue("txtPatientNo", mother)
@@ -36,7 +36,7 @@ Public Class ChildTests
     End Function
 
     ''' <summary>Checks a new child number (btnCheckPtno) and fills a valid entry row, born an hour ago.</summary>
-    Private Shared Function FillChild(page As PageClient, Optional childNo As String = Nothing) As String
+    Friend Shared Function FillChild(page As PageClient, Optional childNo As String = Nothing) As String
         If childNo Is Nothing Then childNo = NewPatient("F", Date.Today)
         SetCell(page, Child, "txtFooterPatientNo", childNo)
         page.Click("btnCheckPtno")
@@ -48,18 +48,12 @@ Public Class ChildTests
         Return childNo
     End Function
 
-    Private Shared Sub AddRow(page As PageClient, grid As String)
+    Friend Shared Sub AddRow(page As PageClient, grid As String)
         page.Click(page.GridField(grid, "ImbtnFootAddRow"), image:=True)
     End Sub
 
     Private Shared Sub RowCommand(page As PageClient, grid As String, button As String, row As Integer)
         page.Click(page.GridField(grid, button, row), image:=True)
-    End Sub
-
-    Private Shared Sub AddDoctor(page As PageClient)
-        page.SetValue("rptDOctor$ctl01$txtFooterDoctor", "Dr. Asha Menon")
-        page.SetValue("rptDOctor$ctl01$hdndocode", "D1")
-        AddRow(page, "rptDOctor")
     End Sub
 
     Private Shared Sub FillStillBirth(page As PageClient, cause As String)
@@ -172,18 +166,12 @@ Public Class ChildTests
     End Sub
 
     <Fact>
-    Public Sub Job10_Save_StoresEntryChildrenAdmissionNewbornStillBirthAndDoctor()
+    Public Sub Job10_Save_StoresEntryChildrenAdmittedNewbornStillBirthAndDoctors()
         Dim mother As String = Nothing
         Dim page = WithMother("3", "2", mother)
         Dim known = FillChild(page)
-        page.SetValue("txtAdmDoctor", "Dr. Asha Menon")
-        page.SetValue("hdnAdmdocode", "D1")
-        page.SetValue("txtAdmBed", "N-02")
-        page.SetValue("hdnBedCode", "B3")
-        page.SetValue("hdnAdmtypeCode", "NB")
-        page.Click("btnAdmSave")
         AddRow(page, Child)
-        ' A newborn with no number: details from the hospital's newborn salutation, registered on save.
+        ' A newborn with no number, marked for admission through the panel: registered on save.
         page.Click("btnLoadNewPatientdetails")
         SetCell(page, Child, "hdfooterRegStatus", "N")
         SetCell(page, Child, "txtGender", "Male")
@@ -192,12 +180,20 @@ Public Class ChildTests
         SetCell(page, Child, "hdReasonCode", "OBS")
         SetCell(page, Child, "txtweight", "3.1")
         SetCell(page, Child, "txtapgarscore", "9")
+        page.SetValue("txtAdmDoctor", "Dr. Asha Menon")
+        page.SetValue("hdnAdmdocode", "D1")
+        page.SetValue("txtAdmBed", "N-02")
+        page.SetValue("hdnBedCode", "B3")
+        page.SetValue("hdnAdmtypeCode", "NB")
+        page.Click("btnAdmSave")
         AddRow(page, Child)
         Assert.Equal({known, ""}, page.Values("hdPatientNo"))
         FillStillBirth(page, "Cord")
         AddRow(page, Still)
-        AddDoctor(page)
+        JobTests.AddDoctor(page, "Dr. Asha Menon", "D1")
+        JobTests.AddDoctor(page, "Dr. Ravi Kumar", "D2")
 
+        Dim ipNo = page.Value("hdnMotherIpNo")
         page.PostEvent("btnSave")
         Assert.True(page.HasScript("ShowError('Info','Data Successfully Saved');"), Warning(page))
         Assert.Equal(mother, page.Value("txtPatientNo"))
@@ -207,11 +203,23 @@ Public Class ChildTests
         Dim slNo = LastEntry(mother)
         Assert.Equal(2L, Scalar("SELECT count(*) FROM birth_child WHERE br_slno = @p0", slNo))
         Dim newborn = CStr(Scalar("SELECT pt_no FROM birth_child WHERE br_slno = @p0 AND bc_slno = 2", slNo))
+        Assert.NotEqual("", newborn)
         Assert.Equal("M", Scalar("SELECT ptc_sex FROM patient WHERE pt_no = @p0", newborn))
-        Assert.Equal("B3", Scalar("SELECT bd_code FROM ipadmission WHERE pt_no = @p0 AND br_slno = @p1", known, slNo))
-        Assert.Equal(0L, Scalar("SELECT count(*) FROM ipadmission WHERE pt_no = @p0", newborn))
+        Assert.Equal("B3", Scalar("SELECT bd_code FROM ipadmission WHERE pt_no = @p0 AND br_slno = @p1", newborn, slNo))
+        Assert.Equal(0L, Scalar("SELECT count(*) FROM ipadmission WHERE pt_no = @p0", known))
         Assert.Equal("M", Scalar("SELECT brc_sex FROM birth_stillbirth WHERE br_slno = @p0", slNo))
-        Assert.Equal("D1", Scalar("SELECT do_code FROM birth_doctor WHERE br_slno = @p0", slNo))
+        Assert.Equal("D1,D2", Scalar("SELECT string_agg(do_code, ',' ORDER BY do_code) FROM birth_doctor WHERE br_slno = @p0", slNo))
+
+        ' Opened again, in the in-patient and the out-patient form.
+        For Each form In {"&PtIpOpStatus=IP&IpNo=" & ipNo, "&PtIpOpStatus=OP"}
+            page = PageClient.SignedIn("?SlNo=" & slNo & form)
+            Assert.Equal("R" & mother, page.Value("txtRegNo"))
+            Assert.Equal({"3", "2"}, {page.Value("txtConfinement"), page.Value("txtLiveBirth")})
+            Assert.Equal({known, newborn}, page.Values("hdPatientNo"))
+            Assert.Equal({"Cord"}, page.Values("hdStillBirthCause"))
+            Assert.Equal({"D1", "D2"}, page.Values("hidDocCode"))
+            Assert.Equal(If(form.Contains("IpNo"), ipNo, ""), page.Value("hdnMotherIpNo"))
+        Next
     End Sub
 
     <Fact>
@@ -234,6 +242,7 @@ Public Class ChildTests
         Assert.True(page.HasScript("ShowError('Info','Data Saved Successfully');"), Warning(page))
         Assert.Equal("Midwife", Scalar("SELECT brc_informedby FROM birth_entry WHERE br_slno = @p0", slNo))
         Assert.Equal(slNo, LastEntry(mother))
+
     End Sub
 
     <Fact>
@@ -253,6 +262,11 @@ Public Class ChildTests
         Assert.Equal("", Warning(page))
         AddRow(page, Child)
         Assert.Equal({childNo}, page.Values("hdPatientNo"))
+        ' Its register number is free for another mother.
+        page.SetValue("txtRegNo", "R" & mother)
+        JobTests.AddDoctor(page, "Dr. Asha Menon", "D1")
+        page.PostEvent("btnSave")
+        Assert.True(page.HasScript("ShowError('Info','Data Successfully Saved');"), Warning(page))
     End Sub
 
     ' ---- Rules and error paths the jobs rest on ---------------------------------------------
@@ -344,7 +358,7 @@ Public Class ChildTests
         Dim page = WithMother("2", "1")
         FillChild(page)
         AddRow(page, Child)
-        AddDoctor(page)
+        JobTests.AddDoctor(page, "Dr. Asha Menon", "D1")
         FillStillBirth(page, "Cord")
         AddRow(page, Still)
         Dim cases As New List(Of Tuple(Of String, String, String)) From {
@@ -382,7 +396,7 @@ Public Class ChildTests
         AddRow(page, Child)
         page.PostEvent("btnSave")
         Assert.Equal("Doctor details not entered.Cannot save", Warning(page))
-        AddDoctor(page)
+        JobTests.AddDoctor(page, "Dr. Asha Menon", "D1")
         Admit(childNo, Date.Now.AddMinutes(-5))
         page.PostEvent("btnSave")
         Assert.Equal("New Born patient already admitted", Warning(page))

@@ -102,7 +102,7 @@ Public Class JobTests
         Assert.Equal("", page.Value("hdnMotherIpNo"))
     End Sub
 
-    Private Shared Sub AddDoctor(page As PageClient, name As String, code As String)
+    Friend Shared Sub AddDoctor(page As PageClient, name As String, code As String)
         page.SetValue("txtFooterDoctor", name)
         page.SetValue("hdndocode", code)
         page.Click(page.GridField("rptDOctor", "ImbtnFootAddRow"), True)
