@@ -242,7 +242,6 @@ Public Class ChildTests
         Assert.True(page.HasScript("ShowError('Info','Data Saved Successfully');"), Warning(page))
         Assert.Equal("Midwife", Scalar("SELECT brc_informedby FROM birth_entry WHERE br_slno = @p0", slNo))
         Assert.Equal(slNo, LastEntry(mother))
-
     End Sub
 
     <Fact>
