@@ -53,6 +53,8 @@ mkdir -p site/js site/jqueryui/js site/CSS
 cp node_modules/jquery/dist/jquery.min.js site/js/jquery.js
 cp node_modules/jquery-datetimepicker/build/jquery.datetimepicker.full.min.js site/jqueryui/js/jquery.datetimepicker.js
 cp node_modules/jquery-datetimepicker/build/jquery.datetimepicker.min.css site/CSS/jquery.datetimepicker.css
+# The search-box stand-in (stubs/SearchBox.js), linked by the head after BirthEntry.js.
+cp stubs/SearchBox.js site/js/SearchBox.js
 
 # Build App (and the library with Npgsql) into site/bin.
 dotnet build src/App.vbproj -p:OutputPath="$SITE/bin/"
