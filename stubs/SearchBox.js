@@ -102,7 +102,7 @@ $(document).on('keydown', 'input[type=text]', function (e) {
     }
 });
 
-$(document).on('input change', 'input[type=text]', function () {
+$(document).on('input', 'input[type=text]', function () {
     var found = SearchBoxOf(this);
     if (!found) return;
     var text = $(this).val();
