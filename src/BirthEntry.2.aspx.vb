@@ -253,7 +253,7 @@ Partial Public Class IP_BirthEntry
                 Dim sbObjdata As BirthRegDto = New BirthRegDto()
                 Dim strdate As String = IIf(CType(siItem.FindControl("hdStillBirthDate"),
                                               HiddenField).Value = "",
-                                            DateTime.Now.ToString("dd/MM/yyyy HH:mm:ss",
+                                            DateTime.Now.ToString("dd/MM/yyyy hh:mm:ss tt",
                                                                   System.
                                                                     Globalization.
                                                                     CultureInfo.

@@ -489,7 +489,7 @@ Partial Public Class IP_BirthEntry
 
         Catch ex As Exception
             _genFunc.AddToLogFile("Method : " & System.Reflection.MethodInfo.GetCurrentMethod().Name + " , Exception: " + ex.Message + " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
-
+            _genFunc.RunScript(Me, "ShowError('Error','Data cannot be deleted');", True)
         End Try
     End Sub
 

@@ -202,11 +202,11 @@ Partial Class IP_BirthEntry
                 End If
 
 
-                ' An empty Apgar score skips the range test. If there is no config row, both
-                ' limits stay 0, so any score above 0 is rejected. For example, 7 > ApgarMax 0.
+                ' An empty Apgar score skips the range test, and so does a missing config row, as
+                ' for the weight below.
                 If CType(item.FindControl("txtapgarscore"), TextBox).Text = "" Then
 
-                ElseIf Convert.ToDouble(CType(item.FindControl("txtapgarscore"), TextBox).Text) < ApgarMin Or Convert.ToDouble(CType(item.FindControl("txtapgarscore"), TextBox).Text) > ApgarMax Then
+                ElseIf dtConfig.Rows.Count > 0 And (Convert.ToDouble(CType(item.FindControl("txtapgarscore"), TextBox).Text) < ApgarMin Or Convert.ToDouble(CType(item.FindControl("txtapgarscore"), TextBox).Text) > ApgarMax) Then
 
                     _genFunc.RunScript(Me, "ShowError('Warning','Baby Apgar score Must be in between " + ApgarMin.ToString + " and " + ApgarMax.ToString + "');", True)
                     ' The out-of-range value is cleared so it must be entered again before the
@@ -288,11 +288,10 @@ Partial Class IP_BirthEntry
 
                 ' An edit is recognised only when hdnrptChildMode is "E" and the footer's txtSlno
                 ' matches a grid row. The matching row is then taken from dtFinal and overwritten
-                ' in place. birthCount = 1 keeps it from being added a second time, and the mode
-                ' goes back to "0" so the next AddRow appends. Otherwise the new row gets the next
-                ' serial, e.g. 3 when two rows exist.
+                ' in place. birthCount = 1 keeps it from being added a second time, and once it is
+                ' written the mode goes back to "0" so the next AddRow appends. Otherwise the new
+                ' row gets the next serial, e.g. 3 when two rows exist.
                 If dtFinal.Select("Slno='" + CType(itemFoot.FindControl("txtSlno"), TextBox).Text + "'").Count <> 0 And hdnrptChildMode.Value = "E" Then
-                    hdnrptChildMode.Value = "0"
                     birthCount = 1
                     drFinal = dtFinal.Select("Slno='" + CType(itemFoot.FindControl("txtSlno"), TextBox).Text + "'").FirstOrDefault
                 Else
@@ -353,7 +352,8 @@ Partial Class IP_BirthEntry
                         Percentage = pDAL.GetPrimaryBirthCount(txtPatientNo.Text.ToString)
                     End If
 
-                    If Percentage > 0 Then
+                    ' Another row of this entry marked primary counts as well.
+                    If Percentage > 0 Or dtFinal.Select("Primary='Y' AND Slno<>'" & drFinal("Slno") & "'").Count > 0 Then
                         _genFunc.RunScript(Me, "ShowError('Warning','Primary Delivery is Already Marked for this Patient ');", False)
                         Exit Sub
                     End If
@@ -370,6 +370,8 @@ Partial Class IP_BirthEntry
                 ' are added.
                 If birthCount <> 1 Then
                     dtFinal.Rows.Add(drFinal)
+                Else
+                    hdnrptChildMode.Value = "0"
                 End If
                 dtFinal.AcceptChanges()
                 rptChildDetails.DataSource = dtFinal
@@ -546,6 +548,9 @@ Partial Class IP_BirthEntry
                 CType(item.FindControl("hdfooterAdmDoctorName"), HiddenField).Value = ""
                 CType(item.FindControl("hdfooterAdmissionTypeName"), HiddenField).Value = ""
                 CType(item.FindControl("hdfooterAdmissionReasonName"), HiddenField).Value = ""
+                CType(item.FindControl("hdfooterAdmStatus"), HiddenField).Value = ""
+                CType(item.FindControl("hdfooterRegStatus"), HiddenField).Value = ""
+                CType(item.FindControl("hdFooterOlddate"), HiddenField).Value = ""
                 CType(item.FindControl("hdfooterRoomTypeCode"), HiddenField).Value = ""
                 CType(item.FindControl("hdfooterRcCode"), HiddenField).Value = ""
                 CType(item.FindControl("hdFooterChildIpNo"), HiddenField).Value = ""
@@ -565,6 +570,7 @@ Partial Class IP_BirthEntry
                 CType(item.FindControl("txtpara"), TextBox).Text = ""
                 CType(item.FindControl("hidFootPara"), HiddenField).Value = ""
                 CType(item.FindControl("cbAdmisssion"), CheckBox).Checked = False
+                hdnrptChildMode.Value = "0"
             End If
             '*****************RepeaterFooter Clear  End
 

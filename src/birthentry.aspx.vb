@@ -128,7 +128,9 @@ Partial Class IP_BirthEntry
                     CType(.FindControl("txtDoctorSlno"), TextBox).Text = ""
                     CType(.FindControl("txtFooterDoctor"), TextBox).Text = ""
                     CType(.FindControl("hdndocode"), HiddenField).Value = ""
+                    CType(.FindControl("hdnFooterOldDocCode"), HiddenField).Value = ""
                 End With
+                hdRptDoctorEdit.Value = "0"
             End If
         Catch ex As Exception
             ' Exceptions are logged and not rethrown, so the page shows no error for a failed

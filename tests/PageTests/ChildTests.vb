@@ -335,6 +335,46 @@ Public Class ChildTests
         AddRow(page, Child)
         Assert.Equal("Primary Delivery is Already Marked for this Patient ", Warning(page))
         Assert.Empty(page.Values("hdPatientNo"))
+        ' Marked while its row is edited: refused, and the row is still the one being edited.
+        page.Fields.Remove(page.GridField(Child, "cbprimary"))
+        AddRow(page, Child)
+        RowCommand(page, Child, "ImbtnEditRow", 1)
+        page.Fields(page.GridField(Child, "cbprimary")) = "on"
+        AddRow(page, Child)
+        Assert.Equal("Primary Delivery is Already Marked for this Patient ", Warning(page))
+        page.Fields.Remove(page.GridField(Child, "cbprimary"))
+        SetCell(page, Child, "txtweight", "3.3")
+        AddRow(page, Child)
+        Assert.Equal({"3.3"}, page.Values("hidWeight"))
+
+        ' Two rows of the entry being made: only one is primary, and that row can be edited.
+        page = WithMother("2", "2")
+        FillChild(page)
+        page.Fields(page.GridField(Child, "cbprimary")) = "on"
+        AddRow(page, Child)
+        FillChild(page)
+        page.Fields(page.GridField(Child, "cbprimary")) = "on"
+        AddRow(page, Child)
+        Assert.Equal("Primary Delivery is Already Marked for this Patient ", Warning(page))
+        Assert.Equal({"Y"}, page.Values("hidPrimary"))
+        RowCommand(page, Child, "ImbtnEditRow", 1)
+        AddRow(page, Child)
+        Assert.Equal({"Y"}, page.Values("hidPrimary"))
+    End Sub
+
+    <Fact>
+    Public Sub Save_StillBirthWithoutItsDate_IsStoredAtTheSaveTime()
+        Dim mother As String = Nothing
+        Dim page = WithMother("2", "1", mother)
+        FillChild(page)
+        AddRow(page, Child)
+        FillStillBirth(page, "Cord")
+        SetCell(page, Still, "txtSBDate", "")
+        AddRow(page, Still)
+        JobTests.AddDoctor(page, "Dr. Asha Menon", "D1")
+        page.PostEvent("btnSave")
+        Assert.True(page.HasScript("ShowError('Info','Data Successfully Saved');"), Warning(page))
+        Assert.Equal(Date.Today, CDate(Scalar("SELECT brd_date::date FROM birth_stillbirth WHERE br_slno = @p0", LastEntry(mother))))
     End Sub
 
     <Fact>
