@@ -96,9 +96,9 @@ Partial Public Class IP_BirthEntry
                 txtauthorityinformed.Focus()
                 Exit Sub
             End If
-            Dim n As Object = IIf(txtpregduration.Text = "", 0, txtpregduration.Text)
+            Dim pregDuration As Object = IIf(txtpregduration.Text = "", 0, txtpregduration.Text)
 
-            If (Convert.ToDouble(n) > Convert.ToDouble(40)) Then
+            If (Convert.ToDouble(pregDuration) > 40) Then
                 _genFunc.RunScript(Me, "ShowError('Warning','Pregnancy Duration cannot be greater than 40 Weeks');", False)
                 txtpregduration.Text = ""
                 txtpregduration.Focus()
@@ -131,36 +131,36 @@ Partial Public Class IP_BirthEntry
                 Exit Sub
             End If
 
-            Dim brCount As Integer = 0
-            Dim strCount As Integer = 0
+            Dim liveCount As Integer = 0
+            Dim totalCount As Integer = 0
             If txtConfinement.Text <> "" Then
-                strCount = Convert.ToInt32(txtConfinement.Text)
+                totalCount = Convert.ToInt32(txtConfinement.Text)
             End If
             If txtLiveBirth.Text <> "" Then
-                brCount = Convert.ToInt32(txtLiveBirth.Text)
+                liveCount = Convert.ToInt32(txtLiveBirth.Text)
             End If
-            Dim bicCount As Integer = Convert.ToInt32(strCount) - Convert.ToInt32(brCount)
-            If (brCount > strCount) Then
+            Dim stillCount As Integer = totalCount - liveCount
+            If (liveCount > totalCount) Then
                 _genFunc.RunScript(Me, "ShowError('Warning','Live birth count does not match with total confinement.');", False)
                 txtLiveBirth.Focus()
                 btnSave.Enabled = True
                 Exit Sub
             End If
 
-            If (brCount > strCount) Then
+            If (liveCount > totalCount) Then
                 _genFunc.RunScript(Me, "ShowError('Warning','Live birth should not exceed total confinement.');", False)
                 txtLiveBirth.Focus()
                 btnSave.Enabled = True
                 Exit Sub
             End If
 
-            If (rptChildDetails.Items.Count <> brCount) Then
+            If (rptChildDetails.Items.Count <> liveCount) Then
                 _genFunc.RunScript(Me, "ShowError('Warning','Live birth count does not match.');$('#Loading').hide();", False)
                 btnSave.Enabled = True
                 Exit Sub
             End If
 
-            If (rptStillBirth.Items.Count <> bicCount) Then
+            If (rptStillBirth.Items.Count <> stillCount) Then
                 _genFunc.RunScript(Me, "ShowError('Warning','Still birth count does not match.');$('#Loading').hide();", False)
                 txtLiveBirth.Focus()
                 btnSave.Enabled = True
@@ -169,8 +169,7 @@ Partial Public Class IP_BirthEntry
 
             Dim MultipleRegno As String
             If (txtRegNo.Text <> "") Then
-                MultipleRegno = ""
-                MultipleRegno = ipBll.CheckMultipleRegNo(txtRegNo.Text.ToString, txtPatientNo.Text.ToString)
+                MultipleRegno = ipBll.CheckMultipleRegNo(txtRegNo.Text, txtPatientNo.Text)
                 If (MultipleRegno > 0) Then
                     _genFunc.RunScript(Me, "ShowError('Warning','Register no already used for another patient');", False)
                     txtRegNo.Focus()
@@ -179,13 +178,13 @@ Partial Public Class IP_BirthEntry
                 End If
             End If
 
-            Dim s1 As Date
-            Dim s2 As Date
+            Dim informedDate As Date
+            Dim currentDate As Date
 
             If txtauthorityinformed.Value <> "" Then
-                _genFunc.ConvertToDate(txtauthorityinformed.Value, s1, "dd/MM/yyyy")
-                _genFunc.ConvertToDate(Date.Now.ToString("dd/MM/yyyy"), s2, "dd/MM/yyyy")
-                If s1 > s2 Then
+                _genFunc.ConvertToDate(txtauthorityinformed.Value, informedDate, "dd/MM/yyyy")
+                _genFunc.ConvertToDate(Date.Now.ToString("dd/MM/yyyy"), currentDate, "dd/MM/yyyy")
+                If informedDate > currentDate Then
                     _genFunc.RunScript(Me, "ShowError('Warning','Inform date cannot be greater than current date');", False)
                     txtauthorityinformed.Focus()
                     btnSave.Enabled = True
@@ -200,7 +199,6 @@ Partial Public Class IP_BirthEntry
             brObject.PtAddress4 = txtAddress4.Text.Replace("'", "''")
             brObject.PatName = txtName.Text.Replace("'", "''")
             brObject.PatIpno = hdnMotherIpNo.Value
-            Dim dateString As String = _genFunc.GetDateString(DateTime.Now.Date, "dd/MM/yyyy")
             brObject.brcRegNo = txtRegNo.Text.Replace("'", "''")
             brObject.PatDOB = DateTime.Now.Date
             brObject.Ptc_Ent = "N"
@@ -208,10 +206,10 @@ Partial Public Class IP_BirthEntry
             brObject.MHCode = CStr(Session("HoCode"))
             brObject.Ptc_Guardian = txtHusband.Text.Replace("'", "''")
             brObject.PatNationality = ""
-            CType(brObject, DTO).UserCode = CStr(Session("UserCode"))
-            brObject.YearAge = Convert.ToInt32("0")
-            brObject.MonthAge = Convert.ToInt32("0")
-            brObject.DayAge = Convert.ToInt32("1")
+            brObject.UserCode = CStr(Session("UserCode"))
+            brObject.YearAge = 0
+            brObject.MonthAge = 0
+            brObject.DayAge = 1
             brObject.ptc_mobile = hdnPtcMobile.Value
 
             Dim strBirthDate = lblDate.Text
@@ -251,15 +249,9 @@ Partial Public Class IP_BirthEntry
             Dim sbirthList As Generic.List(Of BirthRegDto) = New Generic.List(Of BirthRegDto)
             For Each siItem As RepeaterItem In rptStillBirth.Items
                 Dim sbObjdata As BirthRegDto = New BirthRegDto()
-                Dim strdate As String = IIf(CType(siItem.FindControl("hdStillBirthDate"),
-                                              HiddenField).Value = "",
-                                            DateTime.Now.ToString("dd/MM/yyyy hh:mm:ss tt",
-                                                                  System.
-                                                                    Globalization.
-                                                                    CultureInfo.
-                                                                    InvariantCulture),
-                                            CType(siItem.FindControl("hdStillBirthDate"),
-                                                  HiddenField).Value)
+                Dim strdate As String = IIf(CType(siItem.FindControl("hdStillBirthDate"), HiddenField).Value = "",
+                                            DateTime.Now.ToString("dd/MM/yyyy hh:mm:ss tt", CultureInfo.InvariantCulture),
+                                            CType(siItem.FindControl("hdStillBirthDate"), HiddenField).Value)
                 Dim dtrepdate As Date
                 _genFunc.ConvertToDate(strdate, dtrepdate, "dd/MM/yyyy hh:mm:ss tt")
                 sbObjdata.brdDate = dtrepdate
@@ -317,8 +309,7 @@ Partial Public Class IP_BirthEntry
 
                         Exit Sub
                     End If
-                    Dim IsPatientAdmitted As String = ""
-                    IsPatientAdmitted = ipBll.CheckAdmission(babyObjdata.childPtNo)
+                    Dim IsPatientAdmitted As String = ipBll.CheckAdmission(babyObjdata.childPtNo)
 
                     If IsPatientAdmitted.Trim <> "" Then
                         _genFunc.RunScript(Me, "ShowError('Warning','" & IsPatientAdmitted & "');", False)
@@ -332,8 +323,7 @@ Partial Public Class IP_BirthEntry
                             _genFunc.RunScript(Me, "ShowError('Warning','New Born patient already admitted');", False)
                             Exit Sub
                         End If
-                        Dim IsPatientAdmittedinTemp As String = ""
-                        IsPatientAdmittedinTemp = ipBll.CheckAdmission(babyObjdata.childPtNo)
+                        Dim IsPatientAdmittedinTemp As String = ipBll.CheckAdmission(babyObjdata.childPtNo)
 
                         If IsPatientAdmittedinTemp.Trim <> "" Then
                             _genFunc.RunScript(Me, "ShowError('Warning','" & IsPatientAdmittedinTemp & "');", False)
@@ -382,9 +372,7 @@ Partial Public Class IP_BirthEntry
 
             Dim doctList As Generic.List(Of String) = New Generic.List(Of String)
             For i As Integer = 0 To rptDOctor.Items.Count - 1
-                Dim doctobjdata As String
-                doctobjdata = CType(rptDOctor.Items(i).FindControl("hidDocCode"), HtmlInputHidden).Value
-                doctList.Add(doctobjdata)
+                doctList.Add(CType(rptDOctor.Items(i).FindControl("hidDocCode"), HtmlInputHidden).Value)
             Next
             brObject.rmSlNo = hidSlno.Value
             brObject.rmdOccupDate = ""
@@ -446,7 +434,6 @@ Partial Public Class IP_BirthEntry
             Dim ctrl = rptChildDetails.Controls(rptChildDetails.Controls.Count - 1).Controls(0)
             Dim hdfooterAdmDoctor As HiddenField = CType(ctrl.FindControl("hdFooterAdmDoctor"), HiddenField)
             hdfooterAdmDoctor.Value = hdnAdmdocode.Value
-            Dim strdoctor As String = CType(ctrl.FindControl("hdFooterAdmDoctor"), HiddenField).Value
 
             Dim hdfooterAdmType As HiddenField = CType(ctrl.FindControl("hdFooterAdmissionType"), HiddenField)
             hdfooterAdmType.Value = hdnAdmtypeCode.Value
