@@ -16,10 +16,10 @@ Partial Public Class IP_BirthEntry
             ' Only "OP" selects the outpatient query. Any other status, including an empty one,
             ' uses the inpatient query with IpNo.
             If Request("PtIpOpStatus") = "OP" Then
-                _dtParam = _ipAdmissionBll.loadBirthPatientOPDetails((slNo))
+                _dtParam = _ipAdmissionBll.loadBirthPatientOPDetails(slNo)
             Else
                 Dim ipno = Request("IpNo")
-                _dtParam = _ipAdmissionBll.loadBirthPatientDetails((slNo), (ipno))
+                _dtParam = _ipAdmissionBll.loadBirthPatientDetails(slNo, ipno)
             End If
             If _dtParam.Rows.Count > 0 Then
                 hidSlno.Value = slNo
@@ -68,8 +68,7 @@ Partial Public Class IP_BirthEntry
             End If
             ' Children, doctors and stillbirths are loaded by slNo even when no header row was
             ' found.
-            Dim _dtChildDetails As New DataTable
-            _dtChildDetails = _ipAdmissionBll.loadChildDetails(slNo)
+            Dim _dtChildDetails As DataTable = _ipAdmissionBll.loadChildDetails(slNo)
             rptChildDetails.DataSource = _dtChildDetails
             rptChildDetails.DataBind()
             Dim i As Integer
@@ -78,12 +77,10 @@ Partial Public Class IP_BirthEntry
                 DirectCast(rptChildDetails.Items(i).FindControl("ImbtnDeleteRow"), ImageButton).Enabled = False
                 DirectCast(rptChildDetails.Items(i).FindControl("ImbtnEditRow"), ImageButton).Enabled = False
             Next
-            Dim _dtDoctor As New DataTable
-            _dtDoctor = _ipAdmissionBll.loadBirthDoctor(slNo)
+            Dim _dtDoctor As DataTable = _ipAdmissionBll.loadBirthDoctor(slNo)
             rptDOctor.DataSource = _dtDoctor
             rptDOctor.DataBind()
-            Dim _dtStillBirth As New DataTable
-            _dtStillBirth = _ipAdmissionBll.loadStillBirth(slNo)
+            Dim _dtStillBirth As DataTable = _ipAdmissionBll.loadStillBirth(slNo)
             rptStillBirth.DataSource = _dtStillBirth
             rptStillBirth.DataBind()
             ' Any stillbirth row ticks the client checkbox and sets hdstillBirth to "Yes". With no
@@ -251,22 +248,16 @@ Partial Public Class IP_BirthEntry
         _genFunc.RunScript(Me, "$('#txtFooterPatientNo').attr('readonly', true);", True)
         _genFunc.RunScript(Me, "$('#txtSalutaion').attr('readonly', true);", True)
         _genFunc.RunScript(Me, "$('#txtGender').attr('readonly', true);", True)
-        _genFunc.RunScript(Me, "$('#txtGender').attr('readonly', true);", True)
-        _genFunc.RunScript(Me, "$('#txtGender').attr('readonly', true);", True)
-        _genFunc.RunScript(Me, "$('#txtLiveBirth').attr('readonly', true);", True)
-        _genFunc.RunScript(Me, "$('#txtLiveBirth').attr('readonly', true);", True)
-        _genFunc.RunScript(Me, "$('#txtLiveBirth').attr('readonly', true);", True)
         _genFunc.RunScript(Me, "$('#txtIdNumber').attr('readonly', false);", True)
         _genFunc.RunScript(Me, "$('#txtId').attr('readonly', false);", True)
     End Sub
     Protected Sub btnLoadNewPatientdetails_Click(sender As Object, e As EventArgs) Handles btnLoadNewPatientdetails.Click
         Try
-            Dim _dtBabySalutation As New DataTable
             Dim _ipAdmissionBll As New IPAdmissionBLL
             Dim _registrationDal As New RegistrationDAL
             ' Throws if the session has no HoCode. The catch logs it and the footer stays
             ' disabled.
-            _dtBabySalutation = _ipAdmissionBll.GetBabySalutation(Session("HoCode").ToString())
+            Dim _dtBabySalutation As DataTable = _ipAdmissionBll.GetBabySalutation(Session("HoCode").ToString())
             ' With no newborn salutation set up, the user is warned and the footer is not enabled.
             ' Only the first salutation row is used.
             If _dtBabySalutation.Rows.Count > 0 Then
@@ -477,7 +468,7 @@ Partial Public Class IP_BirthEntry
             End If
             ' hidSlno is set only by LoadSearch and emptied by clearValues, so a delete relies on
             ' a record having been loaded first.
-            If _ipAdmissionBll.CancelBirthEntry((hidSlno.Value)) Then
+            If _ipAdmissionBll.CancelBirthEntry(hidSlno.Value) Then
 
                 _genFunc.RunScript(Me, "ShowError('Info','Data deleted successfully');", True)
                 ' The form is reset only after the cancel reports success.

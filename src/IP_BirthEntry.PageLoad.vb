@@ -13,8 +13,7 @@ Partial Class IP_BirthEntry
     Inherits System.Web.UI.Page
 
     Protected Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load
-        Dim genFunc As New GenFunction
-        genFunc.CheckSession()
+        _genFunc.CheckSession()
         txtDiagnosis.Attributes("maxlength") = 100
         hfmhcode.Value = Session("HoCode")
         _genFunc.RunScript(Me, "DrawPicker();", True)
@@ -22,8 +21,6 @@ Partial Class IP_BirthEntry
         _genFunc.RunScript(Me, "dateload();", True)
         _genFunc.RunScript(Me, "dateloadRptDate();", True)
         _genFunc.RunScript(Me, "$('#Loading').css('display', 'none');", True)
-        If Request("Module") = "IP" Then
-        End If
         Dim objDAL As New IPAdmissionDAL
         ' These hidden fields carry the mandatory setting for each column to client script. The
         ' keys are the column names the data layer looks up.
@@ -47,12 +44,10 @@ Partial Class IP_BirthEntry
         If ds.Rows(0)("brn_pregduration").ToString = "Y" Then
             _genFunc.RunScript(Me, "$('#txtpregduration').addClass('Mandatory');", True)
         End If
-        Dim IpParamoucode As String = objDAL.GetIpParamoutlet(Session("HoCode"))
-        hdnoucode.Value = IpParamoucode
+        hdnoucode.Value = objDAL.GetIpParamoutlet(Session("HoCode"))
         ' The date is written day first, as dd/MM/yyyy, and the same format is used for the report
         ' date below.
-        Dim strDate As String = _genFunc.GetDateString(DateTime.Now, "dd/MM/yyyy")
-        lblDate.Text = strDate
+        lblDate.Text = _genFunc.GetDateString(DateTime.Now, "dd/MM/yyyy")
         ' Page fields are rebuilt on every request, so Mode starts as "S" each time. hfMode is
         ' what keeps the mode across postbacks.
         Mode = "S"
