@@ -20,17 +20,16 @@ Partial Class IP_BirthEntry
             Dim drFinal As DataRow
             Dim iCount As Integer = 0
             Dim birthCount As Integer = 0
-            Dim AdmCount As Integer = 0
             Dim LiveBirthCount As Integer = 0
             Dim pDAL As New IPAdmissionDAL
             Dim dtChild As New DataTable
             Dim PatientID As String = ""
-            Dim Percentage As Double
+            Dim PrimaryBirthCount As Double
             Dim ApgarMax As Double = 0
             Dim ApgarMin As Double = 0
             Dim WeightMax As Double = 0
             Dim WeightMin As Double = 0
-            'Step3 Custom columns to datatable
+            ' Custom columns to datatable
 
             dtFinal = New DataTable
             ' Every column is added by name only, so all values are strings. Slno is therefore
@@ -120,16 +119,16 @@ Partial Class IP_BirthEntry
                     Exit Sub
                 End If
 
-                Dim frombirthdate As String = CType(item.FindControl("txtChildBdate"), TextBox).Text()
-                Dim frombirthdate1 As String() = frombirthdate.Split(" "c)
+                Dim birthDateText As String = CType(item.FindControl("txtChildBdate"), TextBox).Text()
+                Dim birthDateParts As String() = birthDateText.Split(" "c)
                 ' The birth text must hold a space before the time. Without it there is no element
                 ' 1, and the exception ends in the Catch below, where it is only logged. For
-                ' example, "dd/MM/yyyy 10:45:30 AM" gives time1 "10:45:30" and Btime
+                ' example, "dd/MM/yyyy 10:45:30 AM" gives birthTime "10:45:30" and birthTimeParts
                 ' {"10","45","30"}.
-                Dim time1 As String = frombirthdate1(1)
-                Dim Btime As String() = time1.Split(":"c)
+                Dim birthTime As String = birthDateParts(1)
+                Dim birthTimeParts As String() = birthTime.Split(":"c)
                 Dim BirthCheckdate As Date
-                Dim Primarydate As Date
+                Dim MotherAdmitDate As Date
                 _genFunc.ConvertToDate(CType(item.FindControl("txtChildBdate"), TextBox).Text, BirthCheckdate, "dd/MM/yyyy hh:mm:ss tt")
 
                 ' The parsed birth date is compared with the server clock, so a future birth date
@@ -140,15 +139,15 @@ Partial Class IP_BirthEntry
                     CType(item.FindControl("txtChildBdate"), TextBox).Focus()
                     Exit Sub
 
-                ElseIf CDbl(Btime(0)) > 12 Or CDbl(Btime(1)) > 59 Or CDbl(Btime(2)) > 59 Then
+                ElseIf CDbl(birthTimeParts(0)) > 12 Or CDbl(birthTimeParts(1)) > 59 Or CDbl(birthTimeParts(2)) > 59 Then
                     _genFunc.RunScript(Me, "ShowError('Warning','Please enter valid birth time ');", False)
                     CType(item.FindControl("txtChildBdate"), TextBox).Focus()
                     Exit Sub
 
                 ElseIf CType(item.FindControl("hdfooterAdmStatus"), HiddenField).Value = "T" Then
 
-                    _genFunc.ConvertToDate(hdnAdmitDate.Value, Primarydate, "dd/MM/yyyy hh:mm:ss tt")
-                    If BirthCheckdate < Primarydate Then
+                    _genFunc.ConvertToDate(hdnAdmitDate.Value, MotherAdmitDate, "dd/MM/yyyy hh:mm:ss tt")
+                    If BirthCheckdate < MotherAdmitDate Then
                         _genFunc.RunScript(Me, "ShowError('Warning','Birth date must be greater than mother admit date ');", False)
                         CType(item.FindControl("txtChildBdate"), TextBox).Focus()
                         Exit Sub
@@ -299,9 +298,9 @@ Partial Class IP_BirthEntry
                 End If
 
                 drFinal("Patient#") = CType(itemFoot.FindControl("txtFooterPatientNo"), TextBox).Text
-                drFinal("Salut") = CType(itemFoot.FindControl("txtSalutaion"), TextBox).Text.ToString
+                drFinal("Salut") = CType(itemFoot.FindControl("txtSalutaion"), TextBox).Text
                 drFinal("SalutCode") = CType(itemFoot.FindControl("hdSalutationCode"), HiddenField).Value
-                drFinal("Name") = CType(itemFoot.FindControl("txtChildMomName"), TextBox).Text.ToString
+                drFinal("Name") = CType(itemFoot.FindControl("txtChildMomName"), TextBox).Text
                 drFinal("MotherName") = ""
                 drFinal("Sex") = CType(itemFoot.FindControl("txtGender"), TextBox).Text
                 drFinal("BrdDate") = CType(itemFoot.FindControl("txtChildBdate"), TextBox).Text
@@ -342,18 +341,18 @@ Partial Class IP_BirthEntry
                 'Primary Birth
                 If drFinal("Primary") = "Y" Then
 
-                    Percentage = 0
+                    PrimaryBirthCount = 0
                     ' When the page was opened with a SlNo query value, the search variant is
                     ' called with that SlNo. New records use the plain count.
                     If Request("SlNo") <> "" Then
-                        Percentage = pDAL.GetPrimaryBirthCountSearch(txtPatientNo.Text.ToString, Request("SlNo"))
+                        PrimaryBirthCount = pDAL.GetPrimaryBirthCountSearch(txtPatientNo.Text, Request("SlNo"))
                     Else
 
-                        Percentage = pDAL.GetPrimaryBirthCount(txtPatientNo.Text.ToString)
+                        PrimaryBirthCount = pDAL.GetPrimaryBirthCount(txtPatientNo.Text)
                     End If
 
                     ' Another row of this entry marked primary counts as well.
-                    If Percentage > 0 Or dtFinal.Select("Primary='Y' AND Slno<>'" & drFinal("Slno") & "'").Count > 0 Then
+                    If PrimaryBirthCount > 0 Or dtFinal.Select("Primary='Y' AND Slno<>'" & drFinal("Slno") & "'").Count > 0 Then
                         _genFunc.RunScript(Me, "ShowError('Warning','Primary Delivery is Already Marked for this Patient ');", False)
                         Exit Sub
                     End If
@@ -378,7 +377,6 @@ Partial Class IP_BirthEntry
                 rptChildDetails.DataBind()
 
 
-                item = Nothing
                 ' Once the grid holds as many rows as the live birth count, the footer is hidden
                 ' so no further child can be added. Val gives 0 for non-numeric text.
                 If rptChildDetails.Items.Count = Val(txtLiveBirth.Text) Then
@@ -447,7 +445,7 @@ Partial Class IP_BirthEntry
                         CType(item.FindControl("hidFootDelivery"), HiddenField).Value = CType(rptChildDetails.Items(K).FindControl("hidDeliveryCode"), HiddenField).Value
                         CType(item.FindControl("txtdeliverytype"), TextBox).Text = CType(rptChildDetails.Items(K).FindControl("hidDeliveryType"), HiddenField).Value
                         CType(item.FindControl("hidFootDeliveryType"), HiddenField).Value = CType(rptChildDetails.Items(K).FindControl("hidDeliveryTypeCode"), HiddenField).Value
-                        CType(item.FindControl("cbprimary"), CheckBox).Checked = IIf(CType(rptChildDetails.Items(K).FindControl("hidPrimary"), HiddenField).Value = "Y", True, False)
+                        CType(item.FindControl("cbprimary"), CheckBox).Checked = CType(rptChildDetails.Items(K).FindControl("hidPrimary"), HiddenField).Value = "Y"
                         CType(item.FindControl("txtweight"), TextBox).Text = CType(rptChildDetails.Items(K).FindControl("hidWeight"), HiddenField).Value
                         CType(item.FindControl("txtapgarscore"), TextBox).Text = CType(rptChildDetails.Items(K).FindControl("hidApgarscore"), HiddenField).Value
                         CType(item.FindControl("txtgravida"), TextBox).Text = CType(rptChildDetails.Items(K).FindControl("hidGravida"), HiddenField).Value
@@ -606,38 +604,38 @@ Partial Class IP_BirthEntry
 
                     disablePatientDetails()
 
-                    Dim dtappointment As DataTable
-                    Dim Slno As String
+                    Dim dtChildAdmission As DataTable
+                    Dim ChildIpNo As String
                     For i As Integer = 0 To rptChildDetails.Items.Count - 1
                         If e.CommandArgument = CType(rptChildDetails.Items(i).FindControl("hdSlNo"), HiddenField).Value Then
 
-                            ' Slno here holds the row's child IP number from hdCHildIpNo, not its
-                            ' grid serial. It is passed with hidSlno to load the stored admission.
-                            Slno = CType(rptChildDetails.Items(i).FindControl("hdCHildIpNo"), HiddenField).Value
+                            ' The row's child IP number is passed with hidSlno to load the stored
+                            ' admission.
+                            ChildIpNo = CType(rptChildDetails.Items(i).FindControl("hdCHildIpNo"), HiddenField).Value
 
-                            dtappointment = pDAL.loadChildAdmDetails(hidSlno.Value, Slno)
+                            dtChildAdmission = pDAL.loadChildAdmDetails(hidSlno.Value, ChildIpNo)
 
 
                             ' Only the first returned row is shown. When nothing is returned, a
                             ' warning is shown and the panel stays as it was.
-                            If dtappointment.Rows.Count > 0 Then
-                                txtAdmissionDate.Text = dtappointment.Rows(0)("IPD_DATE").ToString
-                                txtAdmDoctor.Text = dtappointment.Rows(0)("DOC_NAME").ToString
-                                hdnAdmdocode.Value = dtappointment.Rows(0)("AdmDoctor").ToString
+                            If dtChildAdmission.Rows.Count > 0 Then
+                                txtAdmissionDate.Text = dtChildAdmission.Rows(0)("IPD_DATE").ToString
+                                txtAdmDoctor.Text = dtChildAdmission.Rows(0)("DOC_NAME").ToString
+                                hdnAdmdocode.Value = dtChildAdmission.Rows(0)("AdmDoctor").ToString
                                 'Type
-                                txtAdmType.Text = dtappointment.Rows(0)("ADC_DESCRIPTION").ToString
-                                hdnAdmtypeCode.Value = dtappointment.Rows(0)("AdmissionType").ToString
+                                txtAdmType.Text = dtChildAdmission.Rows(0)("ADC_DESCRIPTION").ToString
+                                hdnAdmtypeCode.Value = dtChildAdmission.Rows(0)("AdmissionType").ToString
                                 'Bed
-                                txtAdmBed.Text = dtappointment.Rows(0)("BDC_NO").ToString
-                                hdnBedCode.Value = dtappointment.Rows(0)("BD_CODE").ToString
+                                txtAdmBed.Text = dtChildAdmission.Rows(0)("BDC_NO").ToString
+                                hdnBedCode.Value = dtChildAdmission.Rows(0)("BD_CODE").ToString
                                 'Reason
 
-                                txtAdmReason.Text = dtappointment.Rows(0)("RSC_DESC").ToString
-                                hdnAdmreason.Value = dtappointment.Rows(0)("RS_CODE").ToString
-                                'Diagonosis
-                                txtDiagnosis.Text = dtappointment.Rows(0)("IPC_DIAGNOSIS").ToString
+                                txtAdmReason.Text = dtChildAdmission.Rows(0)("RSC_DESC").ToString
+                                hdnAdmreason.Value = dtChildAdmission.Rows(0)("RS_CODE").ToString
+                                'Diagnosis
+                                txtDiagnosis.Text = dtChildAdmission.Rows(0)("IPC_DIAGNOSIS").ToString
                                 'roomtype
-                                txtAdmRoomType.Text = dtappointment.Rows(0)("RTC_ALIAS").ToString
+                                txtAdmRoomType.Text = dtChildAdmission.Rows(0)("RTC_ALIAS").ToString
 
                                 ' These fields show a stored admission, so they are disabled and
                                 ' cannot be changed here.
@@ -647,8 +645,8 @@ Partial Class IP_BirthEntry
                                 txtAdmBed.Enabled = False
                                 txtAdmReason.Enabled = False
                                 txtAdmRoomType.Enabled = False
-                                hdnAdmRoomType.Value = dtappointment.Rows(0)("RMC_RTCODE").ToString
-                                hdnAdmRcCode.Value = dtappointment.Rows(0)("RC_CODE").ToString
+                                hdnAdmRoomType.Value = dtChildAdmission.Rows(0)("RMC_RTCODE").ToString
+                                hdnAdmRcCode.Value = dtChildAdmission.Rows(0)("RC_CODE").ToString
 
                                 _genFunc.RunScript(Me, " $('#dvChildAdmission').css('display', 'block');", True)
                                 btnAdmissionSave.Visible = False
