@@ -16,7 +16,6 @@ Partial Class IP_BirthEntry
             Dim dtnew = New DataTable
             Dim dtrNew As DataRow
             Dim intSlno As Integer = 0
-            Dim intDoctSlno As Integer = 0
             Dim intDocSlnoExist As Integer = 0
             Dim intRow As Integer
             ' The columns are added without a type, so they hold strings. This is why the Select

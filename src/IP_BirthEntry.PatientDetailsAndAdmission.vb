@@ -20,52 +20,49 @@ Partial Public Class IP_BirthEntry
 
     Private Sub LoadDetails()
 
-        Dim cls_tada_ipadm As GenFunction
         Try
 
-            cls_tada_ipadm = New GenFunction
             Dim regdate As String
-            Dim ipno As String
+            Dim patientNo As String
             Dim dtPatdetails, dtDetails As New DataTable
             Dim objipadm As New IPAdmissionBLL
-            regdate = lblDate.Text.ToString
-            ipno = txtPatientNo.Text
+            regdate = lblDate.Text
+            patientNo = txtPatientNo.Text
 
             Dim pbl As New PatientBLL
-            ipno = pbl.PatientNumberConvert(ipno.Trim())
-            txtPatientNo.Text = ipno
-            dtDetails = objipadm.GetPatient(ipno)
+            patientNo = pbl.PatientNumberConvert(patientNo.Trim())
+            txtPatientNo.Text = patientNo
+            dtDetails = objipadm.GetPatient(patientNo)
             If dtDetails.Rows.Count > 0 Then
                 Dim patient_sex As String = dtDetails.Rows(0).Item("ptc_sex").ToString()
                 If patient_sex = "M" Then
-                    cls_tada_ipadm.RunScript(Me, "ShowError('Warning','Please select a female patient');", False)
+                    _genFunc.RunScript(Me, "ShowError('Warning','Please select a female patient');", False)
                     txtPatientNo.Text = ""
                     txtPatientNo.Focus()
                     Return
                 End If
                 Dim patient_age As Double = CDbl(dtDetails.Rows(0).Item("PTN_YEARAGE").ToString())
                 If patient_age < 18 Then
-                    cls_tada_ipadm.RunScript(Me, "ShowError('Warning','Patients age is below 18');", False)
+                    _genFunc.RunScript(Me, "ShowError('Warning','Patients age is below 18');", False)
                     txtPatientNo.Text = ""
                     txtPatientNo.Focus()
                     Return
                 End If
 
 
-                Dim validip As String = objipadm.GetValidIpNo(ipno, regdate)
+                Dim validip As String = objipadm.GetValidIpNo(patientNo, regdate)
                 dtPatdetails = objipadm.GetPatientDetail(validip)
 
                 If dtPatdetails.Rows.Count = 0 Then
-                    cls_tada_ipadm.RunScript(Me, "ShowError('Warning','Patient is not admitted');", False)
+                    _genFunc.RunScript(Me, "ShowError('Warning','Patient is not admitted');", False)
                     txtPatientNo.Text = ""
                     txtPatientNo.Focus()
                     Return
                 End If
-                Dim eoc As String
-                eoc = CStr(IIf(IsDBNull(dtPatdetails.Rows(0).Item("IPC_STATUS").ToString().Trim()), "", dtPatdetails.Rows(0).Item("IPC_STATUS").ToString().Trim()))
+                Dim ipcStatus As String = dtPatdetails.Rows(0).Item("IPC_STATUS").ToString().Trim()
 
-                If eoc <> "" Then
-                    cls_tada_ipadm.RunScript(Me, "ShowError('Warning','Patient is not admitted');", False)
+                If ipcStatus <> "" Then
+                    _genFunc.RunScript(Me, "ShowError('Warning','Patient is not admitted');", False)
                     txtPatientNo.Text = ""
                     txtPatientNo.Focus()
                     Return
@@ -95,11 +92,11 @@ Partial Public Class IP_BirthEntry
                 txtAdmBed.Text = dtPatdetails.Rows(0).Item("BDC_NO").ToString()
                 hdnBedCode.Value = dtPatdetails.Rows(0).Item("BD_CODE").ToString()
                 If Not IsDBNull(dtPatdetails.Rows(0).Item("IPD_DATE")) Then
-                    hdnAdmitDate.Value = cls_tada_ipadm.GetDateString(CDate(dtPatdetails.Rows(0).Item("IPD_DATE")), "dd/MM/yyyy hh:mm:ss tt")
+                    hdnAdmitDate.Value = _genFunc.GetDateString(CDate(dtPatdetails.Rows(0).Item("IPD_DATE")), "dd/MM/yyyy hh:mm:ss tt")
                 End If
                 btnAdvance.Enabled = True
             Else
-                cls_tada_ipadm.RunScript(Me, "ShowError('Warning','Patient not found');", False)
+                _genFunc.RunScript(Me, "ShowError('Warning','Patient not found');", False)
                 txtPatientNo.Text = ""
                 txtPatientNo.Focus()
                 Return
@@ -168,7 +165,6 @@ Partial Public Class IP_BirthEntry
         Dim blPat As New MRDPatientLinkingBLL
         Dim dtChk As New DataTable
         Dim msg As String = ""
-        Dim _genFunc As New GenFunction
         Try
             dtChk = blPat.CheckPatientMessage(PatientNo)
             If dtChk.Rows.Count > 0 Then
@@ -187,7 +183,6 @@ Partial Public Class IP_BirthEntry
             End If
 
         Catch ex As Exception
-            Dim cls_TADA_CancelBL As New GenFunction
             _genFunc.AddToLogFile("Method : " & Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & Web.HttpContext.Current.Request.RawUrl, ex, "", "")
             Return False
         End Try

@@ -21,10 +21,8 @@ Partial Class IP_BirthEntry
         Try
             Dim dtTStillBirth As New DataTable
             Dim drStillBirth As DataRow
-            Dim bUpdateFlag, iSumStillBirth, iRowCount, iDifference, iConfinement, iLiveBirth As Integer
-            Dim sDate As String
+            Dim bUpdateFlag, iRowCount, iDifference, iConfinement, iLiveBirth As Integer
             iRowCount = 0
-            iSumStillBirth = 0
             bUpdateFlag = 0
             ' Columns added without a type are String, so Slno is stored and matched as text, as
             ' in the quoted filter below.
@@ -96,7 +94,6 @@ Partial Class IP_BirthEntry
                         dtTStillBirth.Rows.Add(drStillBirth)
                     End If
                 End With
-                sDate = DirectCast(rptStillBirth.Controls(rptStillBirth.Controls.Count - 1).Controls(0).FindControl("txtSBDate"), HtmlInputText).Value
                 ' An update leaves the count unchanged, so only a new row can exceed the limit.
                 ' With a limit of 2 and two rows, a third gives 3 > 2 and is rejected.
                 If dtTStillBirth.Rows.Count > iDifference Then
@@ -181,9 +178,7 @@ Partial Class IP_BirthEntry
                 End With
                 DirectCast(rptStillBirth.Controls(rptStillBirth.Controls.Count - 1).Controls(0).FindControl("txtSBDate"), HtmlInputText).Value = DateTime.Now.ToString("dd/MM/yyyy hh:mm:ss tt", System.Globalization.CultureInfo.InvariantCulture)
             End If
-            ' Only Clear runs the branch below.
-            If Not e.CommandName = "Clear" Then
-            Else
+            If e.CommandName = "Clear" Then
                 ' The footer date is not cleared, so it keeps its current value.
                 With rptStillBirth.Controls(rptStillBirth.Controls.Count - 1).Controls(0)
                     DirectCast(.FindControl("txtFooterSlno"), TextBox).Text = ""
@@ -213,14 +208,13 @@ Partial Class IP_BirthEntry
 
     Protected Sub btnSearchPatient_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSearchPatient.Click
         Try
-            Dim _genFunc As New GenFunction
             Dim dt As New DataTable
             Dim dtPatient As New DataTable
             Dim oIPAdmissionBLL As New IPAdmissionBLL
-            Dim sDate As String = lblDate.Text.ToString
+            Dim sDate As String = lblDate.Text
             Dim sPatientNo As String = txtPatientNo.Text
             Dim ipNo As String
-            Dim _patientblock As Boolean = False
+            Dim _patientNotBlocked As Boolean = False
 
             ' The number is converted before any lookup and written back, so the box shows the
             ' value that was actually searched.
@@ -228,8 +222,8 @@ Partial Class IP_BirthEntry
             txtPatientNo.Text = sPatientNo
 
             ' A False result ends the search without filling the form.
-            _patientblock = CheckBlockPatient(sPatientNo)
-            If _patientblock = False Then
+            _patientNotBlocked = CheckBlockPatient(sPatientNo)
+            If _patientNotBlocked = False Then
                 Exit Sub
             End If
 
@@ -271,7 +265,7 @@ Partial Class IP_BirthEntry
                         Exit Sub
                     Else
                         Dim strIPC_STATUS As String
-                        strIPC_STATUS = IIf(IsDBNull(dtPatient.Rows(0)("IPC_STATUS").ToString.Trim), [String].Empty, dtPatient.Rows(0)("IPC_STATUS").ToString.Trim)
+                        strIPC_STATUS = dtPatient.Rows(0)("IPC_STATUS").ToString.Trim
                         ' Only a blank status counts as currently admitted. Any other value is
                         ' rejected.
                         If strIPC_STATUS <> "" Then
