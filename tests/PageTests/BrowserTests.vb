@@ -8,7 +8,7 @@ Imports System.Threading
 Imports System.Web.Script.Serialization
 
 ''' <summary>
-''' Issue 4: the page's client script in headless Chromium (Debian's chromium, no display), driven over
+''' The page's client script in headless Chromium (Debian's chromium, no display), driven over
 ''' the DevTools protocol on a WebSocket.
 ''' </summary>
 Public Class BrowserTests
